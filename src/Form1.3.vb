@@ -2,7 +2,24 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "Global Variables [PARTIAL: ALL]"
+    Public warning As Decimal
+    Public warningtime As Decimal
+    Public first As Boolean = True
+    Public firstload As Boolean
+    Public audiofilename As String = ""
+    Public calibrated As Integer
+    Public starttick As Integer
+    Public endtick As Integer
+    Public resulttick As Integer
+    Public d As Long
+    Public ktemp1 As Decimal
+    Public ktemp2 As Decimal
+    Public firstmessage As Boolean = True
 
+    ' Milliseconds since the system started, as Windows' GetTickCount gives them.
+    Public Function GetTickCount() As Integer
+        Return Environment.TickCount
+    End Function
 #End Region
 
 #Region "Buttons/Keys"

@@ -1,0 +1,144 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs each step of a test on one WinForms thread, as the program does: the My.Forms default
+''' instances belong to the thread that made them. A step that opens a modal window is posted, and
+''' the test then finds that window among the open forms, reads it and closes it.
+''' </summary>
+Friend Module Ui
+    Private marshal As Control
+    Private ReadOnly errors As New List(Of Exception)
+
+    ''' <summary>The program's My.Forms, as seen from its WinForms thread.</summary>
+    Friend ReadOnly Property Forms As Timer.My.MyProject.MyForms
+        Get
+            Return Timer.My.MyProject.Forms
+        End Get
+    End Property
+
+    Friend ReadOnly Property Settings As Timer.My.MySettings
+        Get
+            Return Timer.My.MySettings.Default
+        End Get
+    End Property
+
+    Private Sub Start()
+        If marshal IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+                                AddHandler Application.ThreadException, Sub(s, e)
+                                                                            SyncLock errors
+                                                                                errors.Add(e.Exception)
+                                                                            End SyncLock
+                                                                        End Sub
+                                marshal = New Control()
+                                marshal.CreateControl()
+                                Dim handle = marshal.Handle
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Friend Function Run(Of T)(ByVal f As Func(Of T)) As T
+        Start()
+        Return CType(marshal.Invoke(f), T)
+    End Function
+
+    Friend Sub Run(ByVal a As Action)
+        Start()
+        marshal.Invoke(a)
+        ThrowErrors()
+    End Sub
+
+    ''' <summary>Starts a step that opens a modal window, without waiting for it.</summary>
+    Friend Sub Post(ByVal a As Action)
+        Start()
+        marshal.BeginInvoke(a)
+    End Sub
+
+    Private Sub ThrowErrors()
+        SyncLock errors
+            If errors.Count > 0 Then
+                Dim first = errors(0)
+                errors.Clear()
+                Throw New Exception("The program threw: " & first.ToString(), first)
+            End If
+        End SyncLock
+    End Sub
+
+    ''' <summary>Waits, while the WinForms thread goes on, until the condition holds.</summary>
+    Friend Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 10) As Boolean
+        Dim until = Date.Now.AddSeconds(seconds)
+        Do
+            If Run(condition) Then Return True
+            ThrowErrors()
+            Thread.Sleep(50)
+        Loop While Date.Now < until
+        Return False
+    End Function
+
+    ''' <summary>A window's title and what it says: a message box's text, or its controls' texts.</summary>
+    Friend Function WindowText(ByVal f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If field IsNot Nothing Then Return f.Text & " " & CStr(field.GetValue(f))
+        Dim texts As New List(Of String) From {f.Text}
+        Dim pending As New Queue(Of Control)(f.Controls.Cast(Of Control))
+        While pending.Count > 0
+            Dim c = pending.Dequeue()
+            texts.Add(c.Text)
+            For Each child As Control In c.Controls
+                pending.Enqueue(child)
+            Next
+        End While
+        Return String.Join(" ", texts)
+    End Function
+
+    Friend Function OpenWindows() As List(Of Form)
+        Return Run(Function() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList())
+    End Function
+
+    ''' <summary>Waits for a shown window whose text holds the given text.</summary>
+    Friend Function Window(ByVal text As String, Optional ByVal seconds As Double = 10) As Form
+        Dim found As Form = Nothing
+        WaitFor(Function()
+                    found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso WindowText(f).Contains(text))
+                    Return found IsNot Nothing
+                End Function, seconds)
+        If found Is Nothing Then
+            Throw New Exception("No window says """ & text & """. Open: " & String.Join(" | ", Run(Function() OpenWindows().Select(Function(f) WindowText(f)).ToList())))
+        End If
+        Return found
+    End Function
+
+    ''' <summary>Waits for a message box that says the text, closes it and returns all it said.</summary>
+    Friend Function CloseMessage(ByVal text As String, Optional ByVal seconds As Double = 10) As String
+        Dim f = Window(text, seconds)
+        Dim said = Run(Function() WindowText(f))
+        Run(Sub() f.Close())
+        Return said
+    End Function
+
+    ''' <summary>
+    ''' Each test starts from a new program: every window is disposed, so My.Forms makes new
+    ''' default instances, and the settings are back at their defaults, past the first start.
+    ''' </summary>
+    Friend Sub Fresh()
+        Run(Sub()
+                For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                    f.Dispose()
+                Next
+                For Each p In GetType(Timer.My.MyProject.MyForms).GetFields(BindingFlags.Public Or BindingFlags.Instance).Where(Function(x) GetType(Form).IsAssignableFrom(x.FieldType))
+                    Dim f = CType(p.GetValue(Forms), Form)
+                    If f IsNot Nothing Then f.Dispose()
+                Next
+                Settings.Reset()
+                Settings.firstrun = False
+            End Sub)
+    End Sub
+End Module
