@@ -5,9 +5,9 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Keyboard shortcut handler on CheckBox2's KeyUp. It does nothing unless usekeys is True. The
-    ''' same key map is wired to RadioButton3, RadioButton1, RadioButton2 and CheckBox1, so
-    ''' shortcuts work whichever of these has focus. A change to the map has to be made in all five
-    ''' handlers.
+    ''' same key map is wired to CheckBox1, so shortcuts work whichever of these has focus; the
+    ''' radio buttons' KeyUp is handled in Form1.2.vb. A change to the map has to be made in all
+    ''' the handlers.
     ''' </summary>
     Private Sub kctop_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox2.KeyUp
         If usekeys = True Then
@@ -100,9 +100,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Same key map as kctop_Keyup, wired to RadioButton3's KeyUp.
+    ''' Same key map as kctop_Keyup. It handles no event: RadioButton3's KeyUp is handled by kcalarm_Keyup.
     ''' </summary>
-    Private Sub kchour_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RadioButton3.KeyUp
+    Private Sub kchour_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If usekeys = True Then
             If running = True Or paused = True Then
                 If e.KeyCode = Keys.S Then
@@ -178,9 +178,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Same key map as kctop_Keyup, wired to RadioButton1's KeyUp.
+    ''' Same key map as kctop_Keyup. It handles no event: RadioButton1's KeyUp is handled by kccountup_Keyup.
     ''' </summary>
-    Private Sub kcmin_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RadioButton1.KeyUp
+    Private Sub kcmin_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If usekeys = True Then
             If running = True Or paused = True Then
                 If e.KeyCode = Keys.S Then
@@ -256,9 +256,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Same key map as kctop_Keyup, wired to RadioButton2's KeyUp.
+    ''' Same key map as kctop_Keyup. It handles no event: RadioButton2's KeyUp is handled by kccountdown_Keyup.
     ''' </summary>
-    Private Sub kcsec_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RadioButton2.KeyUp
+    Private Sub kcsec_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If usekeys = True Then
             If running = True Or paused = True Then
                 If e.KeyCode = Keys.S Then

@@ -22,7 +22,7 @@ Partial Public Class Form1
     Public tod As Date
     Public donetimer As Boolean
     Public shutoff As Boolean
-    Public shutval As Integer
+    Public shutval As Integer = 10
     Public forceshutdown As Boolean
     Public dayofweek As Date
 
@@ -81,11 +81,15 @@ Partial Public Class Form1
                 ' The remaining time is recomputed from the wall clock on every tick, so late or
                 ' missed ticks do not make the display drift.
                 stimeleft = sendtime - Date.Now
-                ' TimeSpan.Hours, Minutes and Seconds are single components (0-23, 0-59, 0-59),
-                ' not totals. Each label shows one of them plus the matching end-time value.
-                Label2.Text = stimeleft.Seconds + NumericUpDown2.Value
-                Label1.Text = stimeleft.Minutes + NumericUpDown1.Value
-                Label11.Text = stimeleft.Hours + NumericUpDown3.Value
+                ' The time counted so far is the end time less the time left, to the nearest
+                ' second, so the end comes on the last tick before sendtime.
+                Dim elapsed As TimeSpan = TimeSpan.FromSeconds((NumericUpDown3.Value * 3600) + (NumericUpDown1.Value * 60) + NumericUpDown2.Value - Math.Round(stimeleft.TotalSeconds))
+                time = elapsed.Seconds
+                min = elapsed.Minutes
+                hour = Math.Floor(elapsed.TotalHours)
+                Label2.Text = time
+                Label1.Text = min
+                Label11.Text = hour
 
                 ' Percentage of the span still remaining. For example, 1 min 30 s left of a 2 min
                 ' setting gives 90 / 120 * 100 = 75.
@@ -300,6 +304,10 @@ Partial Public Class Form1
 
             End If
         End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Call startbutton()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -739,13 +747,14 @@ Partial Public Class Form1
             End If
 
             ' Converts the 24-hour clock to 12-hour and overwrites the hour set above. Hour 0
-            ' becomes 12, 1-12 stay as they are, and 14 becomes 2 with PM.
+            ' becomes 12 AM, 1-11 stay as they are with AM, 12 is PM, and 14 becomes 2 with PM.
             If TimeOfDay.Hour <= 12 Then
                 If TimeOfDay.Hour = 0 Then
                     NumericUpDown3.Value = 12
                 Else
                     NumericUpDown3.Value = TimeOfDay.Hour
                 End If
+                ComboBox1.Text = If(TimeOfDay.Hour = 12, "PM", "AM")
             End If
             If TimeOfDay.Hour > 12 Then
                 NumericUpDown3.Value = TimeOfDay.Hour - 12

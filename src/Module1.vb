@@ -174,7 +174,7 @@ Module Module1
                     Form1.Button2.Enabled = False
                     Form2.Button3.Enabled = False
                     Form1.Button1.Enabled = True
-                ElseIf Form1.ComboBox1.Text = "PM" And (Form1.NumericUpDown3.Value * 60) + Form1.NumericUpDown1.Value + 720 = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = False Then
+                ElseIf Form1.ComboBox1.Text = "PM" And ((Form1.NumericUpDown3.Value Mod 12) * 60) + Form1.NumericUpDown1.Value + 720 = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = False Then
                     MsgBox("The time you set is the current time. Please change the end time to a time in the future.")
                     Form1.Label20.Text = "Error"
                     Form1.running = False
@@ -189,11 +189,11 @@ Module Module1
                     Form1.Button2.Enabled = False
                     Form2.Button3.Enabled = False
                     Form1.Button1.Enabled = True
-                ElseIf Form1.ComboBox1.Text = "PM" And (Form1.NumericUpDown3.Value * 60) + Form1.NumericUpDown1.Value + 720 = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = True And My.Settings.redday = Today Then
+                ElseIf Form1.ComboBox1.Text = "PM" And ((Form1.NumericUpDown3.Value Mod 12) * 60) + Form1.NumericUpDown1.Value + 720 = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = True And My.Settings.redday = Today Then
                     MsgBox("The timer that was set to resume has just ended.")
                     My.Settings.redundant = False
                     resetbutton()
-                ElseIf Form1.ComboBox1.Text = "AM" And (Form1.NumericUpDown3.Value * 60) + Form1.NumericUpDown1.Value = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = False Then
+                ElseIf Form1.ComboBox1.Text = "AM" And ((Form1.NumericUpDown3.Value Mod 12) * 60) + Form1.NumericUpDown1.Value = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = False Then
                     MsgBox("The time you set is the current time. Please change the end time to a time in the future.")
                     Form1.Label20.Text = "Error"
                     Form1.running = False
@@ -209,7 +209,7 @@ Module Module1
                     Form2.Button3.Enabled = False
                     Form1.Button1.Enabled = True
 
-                ElseIf Form1.ComboBox1.Text = "AM" And (Form1.NumericUpDown3.Value * 60) + Form1.NumericUpDown1.Value = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = True And My.Settings.redday = Today Then
+                ElseIf Form1.ComboBox1.Text = "AM" And ((Form1.NumericUpDown3.Value Mod 12) * 60) + Form1.NumericUpDown1.Value = (Hour(TimeOfDay) * 60 + Minute(TimeOfDay)) And My.Settings.redundant = True And My.Settings.redday = Today Then
                     MsgBox("The timer that was set to resume has just ended.")
                     Form1.running = False
                     resetbutton()
@@ -389,6 +389,7 @@ Module Module1
             Form1.Timer1.Enabled = True
             Form1.Timer2.Enabled = False
             Form1.Button6.Text = "Pause"
+            Form2.Button3.Text = "Pause"
             Form1.paused = False
         ElseIf Form1.errorrep = 2 Then
             Form1.anim = Nothing
@@ -396,6 +397,7 @@ Module Module1
             Form1.Timer1.Enabled = True
             Form1.Timer2.Enabled = False
             Form1.Button6.Text = "Pause"
+            Form2.Button3.Text = "Pause"
             Form1.paused = False
         ElseIf Form1.errorrep = 4 Then
             Form1.anim = Nothing
@@ -403,6 +405,7 @@ Module Module1
             Form1.Timer1.Enabled = True
             Form1.Timer2.Enabled = False
             Form1.Button6.Text = "Pause"
+            Form2.Button3.Text = "Pause"
             Form1.paused = False
         Else
             Form1.anim = Nothing

@@ -47,12 +47,18 @@ Friend Module Ui
 
     Friend Function Run(Of T)(ByVal f As Func(Of T)) As T
         Start()
-        Return CType(marshal.Invoke(f), T)
+        Dim pending = marshal.BeginInvoke(f)
+        If Not pending.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30)) Then
+            Throw New TimeoutException("The WinForms thread did not answer. Open: " & String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Text)))
+        End If
+        Return CType(marshal.EndInvoke(pending), T)
     End Function
 
     Friend Sub Run(ByVal a As Action)
-        Start()
-        marshal.Invoke(a)
+        Run(Function()
+                a()
+                Return True
+            End Function)
         ThrowErrors()
     End Sub
 
@@ -87,16 +93,7 @@ Friend Module Ui
     Friend Function WindowText(ByVal f As Form) As String
         Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If field IsNot Nothing Then Return f.Text & " " & CStr(field.GetValue(f))
-        Dim texts As New List(Of String) From {f.Text}
-        Dim pending As New Queue(Of Control)(f.Controls.Cast(Of Control))
-        While pending.Count > 0
-            Dim c = pending.Dequeue()
-            texts.Add(c.Text)
-            For Each child As Control In c.Controls
-                pending.Enqueue(child)
-            Next
-        End While
-        Return String.Join(" ", texts)
+        Return f.Text & " " & String.Join(" ", AllControls(f).Select(Function(c) c.Text))
     End Function
 
     Friend Function OpenWindows() As List(Of Form)
@@ -129,6 +126,9 @@ Friend Module Ui
     ''' default instances, and the settings are back at their defaults, past the first start.
     ''' </summary>
     Friend Sub Fresh()
+        For Each f In Run(Function() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).Reverse().ToList())
+            Run(Sub() f.Close())
+        Next
         Run(Sub()
                 For Each f In Application.OpenForms.Cast(Of Form).ToList()
                     f.Dispose()
@@ -141,4 +141,57 @@ Friend Module Ui
                 Settings.firstrun = False
             End Sub)
     End Sub
+
+    ''' <summary>Raises a control's event as a user's act would, through its protected On method.</summary>
+    Friend Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Every control inside a window.</summary>
+    Friend Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each c As Control In parent.Controls
+            found.Add(c)
+            found.AddRange(AllControls(c))
+        Next
+        Return found
+    End Function
 End Module
+
+''' <summary>Each test starts from a new program and leaves no window open behind it.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected Sub New()
+        Ui.Fresh()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Fresh()
+    End Sub
+
+    Protected ReadOnly Property Main As Timer.Form1
+        Get
+            Return Forms.Form1
+        End Get
+    End Property
+
+    ''' <summary>Starts the main window as My.Application does, past the first start.</summary>
+    Protected Sub ShowMain()
+        Ui.Run(Sub() Forms.Form1.Show())
+    End Sub
+
+    ''' <summary>Runs the kernel engine as Timer1_Tick does once a new second has come.</summary>
+    Protected Sub KernelSteps(ByVal count As Integer)
+        For i = 1 To count
+            Ui.Run(Sub()
+                       Forms.Form1.ktemp1 = 0
+                       Forms.Form1.kernelengine()
+                   End Sub)
+        Next
+    End Sub
+
+    Protected Function Text(ByVal c As Func(Of Control)) As String
+        Return Ui.Run(Function() c().Text)
+    End Function
+End Class
