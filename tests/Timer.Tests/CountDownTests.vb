@@ -18,7 +18,8 @@ Public Class CountDownTests
         Assert.Equal({"3", "2", "1"}, shown)
         Assert.Equal(67, Ui.Run(Function() Main.ProgressBar1.Value))
         Ui.Run(Sub() Main.Timer1.Enabled = True)
-        Ui.Window("The Timer has ended!")
+        Dim ended = Ui.Shown(Of Timer.donemessage)()
+        Assert.Equal("The Timer has ended!", Text(Function() ended.TextBox1))
         Assert.Equal("Not Running", Text(Function() Main.Label20))
     End Sub
 

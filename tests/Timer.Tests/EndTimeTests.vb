@@ -9,9 +9,9 @@ Public Class EndTimeTests
                    Main.Button1.PerformClick()
                End Sub)
         Assert.True(Ui.WaitFor(Function() Main.ProgressBar1.Value = 50, 5), "the bar rises")
-        Dim ended = Ui.Window("The Timer has ended!")
+        Dim ended = Ui.Shown(Of Timer.donemessage)()
+        Assert.Equal("The Timer has ended!", Text(Function() ended.TextBox1))
         Assert.Equal("Not Running", Text(Function() Main.Label20))
-        Assert.IsType(Of Timer.donemessage)(ended)
     End Sub
 
     <Fact>
@@ -21,7 +21,7 @@ Public Class EndTimeTests
         Ui.Post(Sub() startbutton())
         Ui.CloseMessage("The End Time Is Not Set!")
         Assert.Equal("Error", Text(Function() Main.Label20))
-        Assert.True(Ui.Run(Function() Main.Button1.Enabled And Not Main.running))
+        Assert.True(Ui.WaitFor(Function() Main.Button1.Enabled And Not Main.running))
     End Sub
 
     <Fact>

@@ -37,7 +37,17 @@ Friend Module Ui
                                 marshal.CreateControl()
                                 Dim handle = marshal.Handle
                                 ready.Set()
-                                Application.Run()
+                                Do
+                                    Try
+                                        Application.Run()
+                                        Exit Do
+                                    Catch ex As Exception
+                                        ' Mono lets an exception in a timer's tick leave the message loop.
+                                        SyncLock errors
+                                            errors.Add(ex)
+                                        End SyncLock
+                                    End Try
+                                Loop
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
@@ -67,6 +77,15 @@ Friend Module Ui
         Start()
         marshal.BeginInvoke(a)
     End Sub
+
+    ''' <summary>What the program threw since the last look, taken away.</summary>
+    Friend Function TakeErrors() As List(Of Exception)
+        SyncLock errors
+            Dim taken = errors.ToList()
+            errors.Clear()
+            Return taken
+        End SyncLock
+    End Function
 
     Private Sub ThrowErrors()
         SyncLock errors
@@ -107,9 +126,24 @@ Friend Module Ui
                     found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso WindowText(f).Contains(text))
                     Return found IsNot Nothing
                 End Function, seconds)
+        Thread.Sleep(200)
         If found Is Nothing Then
             Throw New Exception("No window says """ & text & """. Open: " & String.Join(" | ", Run(Function() OpenWindows().Select(Function(f) WindowText(f)).ToList())))
         End If
+        Return found
+    End Function
+
+    ''' <summary>Waits for a shown window of the given kind.</summary>
+    Friend Function Shown(Of T As Form)(Optional ByVal seconds As Double = 10) As T
+        Dim found As T = Nothing
+        If Not WaitFor(Function()
+                           found = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                           Return found IsNot Nothing
+                       End Function, seconds) Then
+            Throw New Exception("No " & GetType(T).Name & " is shown. Open: " & String.Join(" | ", OpenWindows().Select(Function(f) f.Text)))
+        End If
+        ' A modal window is shown before its loop runs; a moment lets that loop start.
+        Thread.Sleep(200)
         Return found
     End Function
 
@@ -143,7 +177,7 @@ Friend Module Ui
     End Sub
 
     ''' <summary>Raises a control's event as a user's act would, through its protected On method.</summary>
-    Friend Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+    Friend Sub Raise(ByVal c As Object, ByVal name As String, ByVal e As EventArgs)
         c.GetType().GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
@@ -190,6 +224,11 @@ Public MustInherit Class ProgramTest
                    End Sub)
         Next
     End Sub
+
+    ''' <summary>Closed: Mono may close a window without disposing it, but its handle is gone.</summary>
+    Protected Shared Function Closed(ByVal f As Form) As Boolean
+        Return f.IsDisposed OrElse Not f.IsHandleCreated
+    End Function
 
     Protected Function Text(ByVal c As Func(Of Control)) As String
         Return Ui.Run(Function() c().Text)

@@ -1,0 +1,102 @@
+Public Class AlarmTests
+    Inherits ProgramTest
+
+    ''' <summary>Waits for a time of day whose next minute is in the same hour, well before the minute turns.</summary>
+    Private Shared Sub AwayFromTheHour()
+        While Date.Now.Minute = 59 OrElse Date.Now.Minute = 0 OrElse Date.Now.Second > 50
+            Threading.Thread.Sleep(500)
+        End While
+    End Sub
+
+    ''' <summary>Sets the alarm, starts it and runs one engine pass: the remaining time, or the message it gives.</summary>
+    Private Function AlarmSays(ByVal hour As Integer, ByVal minute As Integer, ByVal ampm As String) As String
+        Ui.Run(Sub()
+                   Main.RadioButton3.Checked = True
+                   Main.NumericUpDown3.Minimum = 0
+                   Main.NumericUpDown3.Value = hour
+                   Main.NumericUpDown1.Value = minute
+                   Main.ComboBox1.Text = ampm
+               End Sub)
+        Ui.Post(Sub()
+                    startbutton()
+                    Main.Timer1.Enabled = False
+                    Main.ktemp1 = 0
+                    If Main.running Then Main.kernelengine()
+                End Sub)
+        Dim said As String = Nothing
+        Ui.WaitFor(Function()
+                       Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                       If box IsNot Nothing Then
+                           said = Ui.WindowText(box)
+                           box.Close()
+                       ElseIf Main.Label22.Text <> "" Then
+                           said = Main.Label22.Text
+                       End If
+                       Return said IsNot Nothing
+                   End Function)
+        Ui.Run(Sub() stopbutton())
+        Return said
+    End Function
+
+    <Fact>
+    Public Sub An_alarm_a_minute_ahead_counts_its_minute_and_ends()
+        AwayFromTheHour()
+        ShowMain()
+        Ui.Run(Sub()
+                   Main.RadioButton3.Checked = True
+                   Main.TextBox1.Text = "Time to go"
+                   Main.Button1.PerformClick()
+               End Sub)
+        Assert.True(Ui.WaitFor(Function() Main.Label22.Text = "1 Minute Remaining"))
+        Dim ended = Ui.Shown(Of Timer.donemessage)(75)
+        Assert.Equal("Time to go", Text(Function() ended.TextBox1))
+    End Sub
+
+    <Fact>
+    Public Sub Twelve_o_clock_AM_and_PM_and_the_other_hours_count_from_the_right_midnight()
+        AwayFromTheHour()
+        ShowMain()
+        For Each target In {(12, "AM", 0), (12, "PM", 720), (11, "PM", 1380)}
+            Dim left = target.Item3 + 30 - (Date.Now.Hour * 60 + Date.Now.Minute)
+            Dim said = AlarmSays(target.Item1, 30, target.Item2)
+            If left > 0 Then
+                Assert.Equal(left & If(left = 1, " Minute Remaining", " Minutes Remaining"), said)
+            ElseIf left < 0 Then
+                Assert.Contains("You must pick a time that has not happened yet", said)
+            Else
+                Assert.Contains("The time you set is the current time", said)
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub The_current_time_a_past_time_0_00_and_an_unknown_AM_PM_are_refused()
+        AwayFromTheHour()
+        ShowMain()
+        Dim now = Date.Now
+        Assert.Contains("The time you set is the current time", AlarmSays(If(now.Hour Mod 12 = 0, 12, now.Hour Mod 12), now.Minute, If(now.Hour < 12, "AM", "PM")))
+        Assert.Contains("You must pick a time that has not happened yet", AlarmSays(12, 0, "AM"))
+        Assert.Contains("You must set a timer end time", AlarmSays(0, 0, "AM"))
+        Assert.Contains("There is an unknown value in the 'AM/PM' field", AlarmSays(10, 0, "XM"))
+    End Sub
+
+    <Fact>
+    Public Sub A_later_date_counts_days_and_a_past_date_goes_back_to_today()
+        ShowMain()
+        Dim pick = Sub(day As Date)
+                       Ui.Post(Sub()
+                                   Main.RadioButton3.Checked = True
+                                   Main.Button11.PerformClick()
+                                   Main.MonthCalendar1.SetDate(day)
+                                   Ui.Raise(Main.MonthCalendar1, "DateSelected", New DateRangeEventArgs(day, day))
+                               End Sub)
+                   End Sub
+        pick(Today.AddDays(-1))
+        Ui.CloseMessage("The Date you selected was in the past")
+        Assert.True(Ui.WaitFor(Function() Main.dayofweek = Today))
+        pick(Today.AddDays(1))
+        Assert.True(Ui.WaitFor(Function() Main.dayofweek = Today.AddDays(1)))
+        Dim said = AlarmSays(11, 30, "AM")
+        Assert.Contains("(with 1 Day) Remaining", said)
+    End Sub
+End Class
