@@ -160,6 +160,15 @@ Friend Module Ui
     ''' default instances, and the settings are back at their defaults, past the first start.
     ''' </summary>
     Friend Sub Fresh()
+        CloseAll()
+        Run(Sub()
+                Settings.Reset()
+                Settings.firstrun = False
+            End Sub)
+    End Sub
+
+    ''' <summary>Ends the program's windows, as quitting does; the settings stay for the next start.</summary>
+    Friend Sub CloseAll()
         For Each f In Run(Function() Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).Reverse().ToList())
             Run(Sub() f.Close())
         Next
@@ -171,8 +180,6 @@ Friend Module Ui
                     Dim f = CType(p.GetValue(Forms), Form)
                     If f IsNot Nothing Then f.Dispose()
                 Next
-                Settings.Reset()
-                Settings.firstrun = False
             End Sub)
     End Sub
 
