@@ -494,6 +494,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Label25)
         Me.Controls.Add(Me.Label24)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.Name = "Form1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -390,6 +390,14 @@ Partial Public Class Form1
         helpform.Show()
     End Sub
 
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        ' Mono makes no help request from F1, so the key itself raises one (KeyPreview is on).
+        If e.KeyCode = Keys.F1 Then
+            e.Handled = True
+            OnHelpRequested(New HelpEventArgs(MousePosition))
+        End If
+    End Sub
+
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Starts as today. This is replaced by the saved day when a pending alarm is restored

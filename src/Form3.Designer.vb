@@ -84,7 +84,7 @@ Partial Class Form3
         'RadioButton2
         '
         Me.RadioButton2.AutoSize = True
-        Me.RadioButton2.Location = New System.Drawing.Point(140, 96)
+        Me.RadioButton2.Location = New System.Drawing.Point(150, 96)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.TabIndex = 4
         Me.RadioButton2.Text = "Kernel"
@@ -92,7 +92,7 @@ Partial Class Form3
         'RadioButton3
         '
         Me.RadioButton3.AutoSize = True
-        Me.RadioButton3.Location = New System.Drawing.Point(210, 96)
+        Me.RadioButton3.Location = New System.Drawing.Point(240, 96)
         Me.RadioButton3.Name = "RadioButton3"
         Me.RadioButton3.TabIndex = 5
         Me.RadioButton3.Text = "System"

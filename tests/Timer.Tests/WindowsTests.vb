@@ -104,7 +104,7 @@ Public Class WindowsTests
         Assert.Contains("The version that you are currently running is Version 1.0.0.0.", Ui.CloseMessage("Check this page"))
         Assert.True(Ui.Run(Function() Forms.webupdateform4.Visible))
 
-        Ui.Run(Sub() Ui.Raise(Main, "HelpRequested", New HelpEventArgs(Drawing.Point.Empty)))
+        Ui.Run(Sub() Ui.Raise(Main, "KeyDown", New KeyEventArgs(Keys.F1)))
         Dim help = Ui.Shown(Of Timer.helpform)()
         Assert.Contains("S Start", Text(Function() help.TextBox1))
     End Sub
