@@ -88,7 +88,7 @@ Partial Class Form1
         '
         'RadioButton1
         '
-        Me.RadioButton1.AutoSize = True
+        Me.RadioButton1.Size = New System.Drawing.Size(92, 17)
         Me.RadioButton1.Location = New System.Drawing.Point(12, 12)
         Me.RadioButton1.Text = "Count Up"
         Me.RadioButton1.Name = "RadioButton1"
@@ -96,7 +96,7 @@ Partial Class Form1
         '
         'RadioButton2
         '
-        Me.RadioButton2.AutoSize = True
+        Me.RadioButton2.Size = New System.Drawing.Size(100, 17)
         Me.RadioButton2.Location = New System.Drawing.Point(110, 12)
         Me.RadioButton2.Text = "Count Down"
         Me.RadioButton2.Name = "RadioButton2"
@@ -104,7 +104,7 @@ Partial Class Form1
         '
         'RadioButton3
         '
-        Me.RadioButton3.AutoSize = True
+        Me.RadioButton3.Size = New System.Drawing.Size(130, 17)
         Me.RadioButton3.Location = New System.Drawing.Point(215, 12)
         Me.RadioButton3.Text = "Time Of Day Alarm"
         Me.RadioButton3.Name = "RadioButton3"

@@ -63,7 +63,7 @@ Partial Public Class Form1
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents Label19 As System.Windows.Forms.Label
-    Friend WithEvents trayicon As System.Windows.Forms.NotifyIcon
+    Friend WithEvents trayicon As New System.Windows.Forms.NotifyIcon
     Friend WithEvents traymenu As System.Windows.Forms.ContextMenu
     Friend WithEvents trayopen As System.Windows.Forms.MenuItem
     Friend WithEvents trayexit As System.Windows.Forms.MenuItem
@@ -410,7 +410,7 @@ Partial Public Class Form1
         ' Raises RadioButton1's handler, which resets the inputs and unchecks CheckBox1.
         RadioButton1.Checked = True
 
-        trayicon = New NotifyIcon(Me.components)
+        Me.components.Add(trayicon)
         traymenu = New ContextMenu()
         trayicon.Icon = My.Resources.timernew6
         trayicon.Text = "Timer"
@@ -738,34 +738,22 @@ Partial Public Class Form1
             Form2.Button3.Enabled = False
 
             ' Suggests an alarm one minute after the current time. At :59 the minute rolls over to
-            ' 0.
-            If TimeOfDay.Minute < 59 Then
-                NumericUpDown1.Value = TimeOfDay.Minute + 1
+            ' 0 and the hour to the next.
+            Dim suggested As Date = TimeOfDay.AddMinutes(1)
+            NumericUpDown1.Value = suggested.Minute
 
-            ElseIf TimeOfDay.Minute = 59 And ComboBox1.Text = "AM" Then
-                NumericUpDown1.Value = 0
-                NumericUpDown3.Value = TimeOfDay.Hour + 1
-
-            ElseIf TimeOfDay.Minute = 59 And ComboBox1.Text = "PM" Then
-                NumericUpDown1.Value = 0
-                NumericUpDown3.Value = TimeOfDay.Hour - 12 + 1
-
-            Else
-                NumericUpDown3.Value = TimeOfDay.Hour + 1
-            End If
-
-            ' Converts the 24-hour clock to 12-hour and overwrites the hour set above. Hour 0
-            ' becomes 12 AM, 1-11 stay as they are with AM, 12 is PM, and 14 becomes 2 with PM.
-            If TimeOfDay.Hour <= 12 Then
-                If TimeOfDay.Hour = 0 Then
+            ' Converts the suggested hour from the 24-hour clock to 12-hour. Hour 0 becomes 12 AM,
+            ' 1-11 stay as they are with AM, 12 is PM, and 14 becomes 2 with PM.
+            If suggested.Hour <= 12 Then
+                If suggested.Hour = 0 Then
                     NumericUpDown3.Value = 12
                 Else
-                    NumericUpDown3.Value = TimeOfDay.Hour
+                    NumericUpDown3.Value = suggested.Hour
                 End If
-                ComboBox1.Text = If(TimeOfDay.Hour = 12, "PM", "AM")
+                ComboBox1.Text = If(suggested.Hour = 12, "PM", "AM")
             End If
-            If TimeOfDay.Hour > 12 Then
-                NumericUpDown3.Value = TimeOfDay.Hour - 12
+            If suggested.Hour > 12 Then
+                NumericUpDown3.Value = suggested.Hour - 12
                 ComboBox1.Text = "PM"
             End If
         End If

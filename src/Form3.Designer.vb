@@ -75,7 +75,7 @@ Partial Class Form3
         '
         'RadioButton1
         '
-        Me.RadioButton1.AutoSize = True
+        Me.RadioButton1.Size = New System.Drawing.Size(85, 17)
         Me.RadioButton1.Location = New System.Drawing.Point(60, 96)
         Me.RadioButton1.Name = "RadioButton1"
         Me.RadioButton1.TabIndex = 3
@@ -83,7 +83,7 @@ Partial Class Form3
         '
         'RadioButton2
         '
-        Me.RadioButton2.AutoSize = True
+        Me.RadioButton2.Size = New System.Drawing.Size(85, 17)
         Me.RadioButton2.Location = New System.Drawing.Point(150, 96)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.TabIndex = 4
@@ -91,7 +91,7 @@ Partial Class Form3
         '
         'RadioButton3
         '
-        Me.RadioButton3.AutoSize = True
+        Me.RadioButton3.Size = New System.Drawing.Size(75, 17)
         Me.RadioButton3.Location = New System.Drawing.Point(240, 96)
         Me.RadioButton3.Name = "RadioButton3"
         Me.RadioButton3.TabIndex = 5

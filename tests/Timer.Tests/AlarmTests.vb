@@ -52,6 +52,39 @@ Public Class AlarmTests
         Assert.Equal("Time to go", Text(Function() ended.TextBox1))
     End Sub
 
+    ''' <summary>Puts the process's clock in a zone made with zic, where it is now hour:59 with 15 seconds or more to go.</summary>
+    Private Shared Sub ClockAt59(ByVal hour As Integer)
+        While Date.UtcNow.Second > 45
+            Threading.Thread.Sleep(500)
+        End While
+        Dim offset = (hour * 60 + 59 - (Date.UtcNow.Hour * 60 + Date.UtcNow.Minute) + 1440 + 720) Mod 1440 - 720
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "zone" & hour)).FullName
+        IO.File.WriteAllText(IO.Path.Combine(folder, "zone"), "Zone Test/At59 " & If(offset < 0, "-", "") & (Math.Abs(offset) \ 60) & ":" & (Math.Abs(offset) Mod 60).ToString("00") & " - TST" & vbLf)
+        Process.Start("/usr/sbin/zic", "-d " & folder & " " & IO.Path.Combine(folder, "zone")).WaitForExit()
+        Environment.SetEnvironmentVariable("TZ", IO.Path.Combine(folder, "Test", "At59"))
+        TimeZoneInfo.ClearCachedData()
+    End Sub
+
+    <Fact>
+    Public Sub At_minute_59_the_suggestion_is_the_next_hour_at_0()
+        Dim zone = Environment.GetEnvironmentVariable("TZ")
+        ShowMain()
+        Try
+            For Each c In {(10, 11, "AM"), (11, 12, "PM"), (14, 3, "PM"), (23, 12, "AM")}
+                ClockAt59(c.Item1)
+                Assert.Equal(c.Item1 & ":59", Date.Now.Hour & ":" & Date.Now.Minute)
+                Ui.Run(Sub()
+                           Main.RadioButton1.Checked = True
+                           Main.RadioButton3.Checked = True
+                       End Sub)
+                Assert.Equal(c.Item2 & ":0 " & c.Item3, Text(Function() Main.NumericUpDown3) & ":" & Text(Function() Main.NumericUpDown1) & " " & Text(Function() Main.ComboBox1))
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("TZ", zone)
+            TimeZoneInfo.ClearCachedData()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Twelve_o_clock_AM_and_PM_and_the_other_hours_count_from_the_right_midnight()
         AwayFromTheHour()

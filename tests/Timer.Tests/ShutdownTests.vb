@@ -33,10 +33,9 @@ Public Class ShutdownTests
             Assert.True(Ui.WaitFor(Function() File.Exists(recorder & ".log")))
             Threading.Thread.Sleep(200)
             Assert.Equal("-f -s -t 10 -c Timer Scheduled Forced Shutdown", File.ReadAllText(recorder & ".log").Trim())
-            ' After closing, the end of the run goes on with a new, unloaded main window, whose
-            ' missing tray icon fails in stopbutton; the computer is shutting down by then.
+            ' After closing, the end of the run goes on without an error.
             Threading.Thread.Sleep(500)
-            Ui.TakeErrors()
+            Assert.Empty(Ui.TakeErrors())
             Assert.True(Ui.Run(Function() Closed(closing)))
         Finally
             Environment.SetEnvironmentVariable("PATH", searchPath)

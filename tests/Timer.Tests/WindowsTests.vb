@@ -55,6 +55,18 @@ Public Class WindowsTests
     End Sub
 
     <Fact>
+    Public Sub No_mode_or_engine_button_covers_the_circle_of_the_next()
+        ShowMain()
+        Ui.Run(Sub() Forms.Form3.Show())
+        For Each row In Ui.Run(Function() {New Control() {Main.RadioButton1, Main.RadioButton2, Main.RadioButton3}, New Control() {Forms.Form3.RadioButton1, Forms.Form3.RadioButton2, Forms.Form3.RadioButton3}})
+            For i = 0 To 1
+                Dim left = row(i), right = row(i + 1)
+                Assert.True(Ui.Run(Function() left.Right <= right.Left), left.Text & " covers " & right.Text)
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Always_on_top_follows_the_box()
         ShowMain()
         Ui.Run(Sub() Main.CheckBox2.Checked = True)
@@ -69,6 +81,8 @@ Public Class WindowsTests
         Dim quitting = Main
         Ui.Run(Sub() quitting.Button4.PerformClick())
         Assert.True(Ui.WaitFor(Function() Closed(quitting)))
+        ' The tray icon goes with the window; one left over keeps the process alive on a desktop with a tray.
+        Assert.Null(Ui.Run(Function() quitting.trayicon.Icon))
 
         Ui.Fresh()
         ShowMain()
