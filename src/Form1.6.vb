@@ -435,13 +435,13 @@ Partial Public Class Form1
             ' day-of-week region below.
             If dayofweek = Today.ToShortDateString Then
                 If ComboBox1.Text = "AM" And NumericUpDown3.Value = 12 Then
-                    temp1 = NumericUpDown1.Value - 12 + (Label26.Text * 24 * 60) + (NumericUpDown3.Value * 60)
+                    temp1 = NumericUpDown1.Value - 720 + (NumericUpDown3.Value * 60)
                     If first = True Then
                         temp2 = (TimeOfDay.Hour * 60) + TimeOfDay.Minute
                         temp3 = temp1 - temp2
                         first = False
                     End If
-                    temp4 = NumericUpDown1.Value - 12 + (Label26.Text * 24 * 60) - TimeOfDay.Minute
+                    temp4 = NumericUpDown1.Value - 720 - TimeOfDay.Minute
                     temp6 = (NumericUpDown3.Value * 60) - (TimeOfDay.Hour * 60)
                     temp7 = temp6 + temp4
                     temp5 = ((temp7) / temp3) * 100
@@ -720,13 +720,13 @@ Partial Public Class Form1
         If dayofweek > Today And RadioButton3.Checked = True Then
             Label26.Text = (dayofweek - Today).TotalDays
             If ComboBox1.Text = "AM" And NumericUpDown3.Value = 12 Then
-                temp1 = NumericUpDown3.Value - 17280 + NumericUpDown1.Value
+                temp1 = NumericUpDown3.Value - 12 + (Label26.Text * 24 * 60) + NumericUpDown1.Value
                 If first = True Then
                     temp2 = (TimeOfDay.Hour * 60) + TimeOfDay.Minute
                     temp3 = temp1 - temp2
                     first = False
                 End If
-                temp4 = NumericUpDown3.Value - 17280 - TimeOfDay.Minute
+                temp4 = NumericUpDown3.Value - 12 + (Label26.Text * 24 * 60) - TimeOfDay.Minute
                 temp6 = NumericUpDown1.Value - (TimeOfDay.Hour * 60)
                 temp7 = temp6 + temp4
                 temp5 = ((temp7) / temp3) * 100

@@ -70,10 +70,13 @@ Partial Public Class Form1
     Friend WithEvents trayabout As System.Windows.Forms.MenuItem
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If My.Settings.kernelengine = False And My.Settings.systemon = False Then
+        ' The system engine runs only count up to an end time, as startbutton sets it up; every
+        ' other mode keeps the software or kernel engine that startbutton set its tick for.
+        Dim systemrun As Boolean = My.Settings.systemon And RadioButton1.Checked And CheckBox1.Checked
+        If My.Settings.kernelengine = False And systemrun = False Then
             softwareengine()
             Exit Sub
-        ElseIf My.Settings.kernelengine = True And My.Settings.systemon = False Then
+        ElseIf My.Settings.kernelengine = True And systemrun = False Then
             kernelengine()
             Exit Sub
         ElseIf My.Settings.systemon = True Then

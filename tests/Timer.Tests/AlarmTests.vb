@@ -8,7 +8,7 @@ Public Class AlarmTests
         End While
     End Sub
 
-    ''' <summary>Sets the alarm, starts it and runs one engine pass: the remaining time, or the message it gives.</summary>
+    ''' <summary>Sets the alarm, starts it and runs one pass of the picked engine: the remaining time, or the message it gives.</summary>
     Private Function AlarmSays(ByVal hour As Integer, ByVal minute As Integer, ByVal ampm As String) As String
         Ui.Run(Sub()
                    Main.RadioButton3.Checked = True
@@ -21,7 +21,7 @@ Public Class AlarmTests
                     startbutton()
                     Main.Timer1.Enabled = False
                     Main.ktemp1 = 0
-                    If Main.running Then Main.kernelengine()
+                    If Main.running Then Ui.Raise(Main.Timer1, "Tick", EventArgs.Empty)
                 End Sub)
         Dim said As String = Nothing
         Ui.WaitFor(Function()
@@ -52,16 +52,16 @@ Public Class AlarmTests
         Assert.Equal("Time to go", Text(Function() ended.TextBox1))
     End Sub
 
-    ''' <summary>Puts the process's clock in a zone made with zic, where it is now hour:59 with 15 seconds or more to go.</summary>
-    Private Shared Sub ClockAt59(ByVal hour As Integer)
+    ''' <summary>Puts the process's clock in a zone made with zic, where it is now hour:minute with 15 seconds or more to go.</summary>
+    Private Shared Sub ClockAt(ByVal hour As Integer, ByVal minute As Integer)
         While Date.UtcNow.Second > 45
             Threading.Thread.Sleep(500)
         End While
-        Dim offset = (hour * 60 + 59 - (Date.UtcNow.Hour * 60 + Date.UtcNow.Minute) + 1440 + 720) Mod 1440 - 720
+        Dim offset = (hour * 60 + minute - (Date.UtcNow.Hour * 60 + Date.UtcNow.Minute) + 1440 + 720) Mod 1440 - 720
         Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "zone" & hour)).FullName
-        IO.File.WriteAllText(IO.Path.Combine(folder, "zone"), "Zone Test/At59 " & If(offset < 0, "-", "") & (Math.Abs(offset) \ 60) & ":" & (Math.Abs(offset) Mod 60).ToString("00") & " - TST" & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "zone"), "Zone Test/Now " & If(offset < 0, "-", "") & (Math.Abs(offset) \ 60) & ":" & (Math.Abs(offset) Mod 60).ToString("00") & " - TST" & vbLf)
         Process.Start("/usr/sbin/zic", "-d " & folder & " " & IO.Path.Combine(folder, "zone")).WaitForExit()
-        Environment.SetEnvironmentVariable("TZ", IO.Path.Combine(folder, "Test", "At59"))
+        Environment.SetEnvironmentVariable("TZ", IO.Path.Combine(folder, "Test", "Now"))
         TimeZoneInfo.ClearCachedData()
     End Sub
 
@@ -71,7 +71,7 @@ Public Class AlarmTests
         ShowMain()
         Try
             For Each c In {(10, 11, "AM"), (11, 12, "PM"), (14, 3, "PM"), (23, 12, "AM")}
-                ClockAt59(c.Item1)
+                ClockAt(c.Item1, 59)
                 Assert.Equal(c.Item1 & ":59", Date.Now.Hour & ":" & Date.Now.Minute)
                 Ui.Run(Sub()
                            Main.RadioButton1.Checked = True
@@ -100,6 +100,22 @@ Public Class AlarmTests
                 Assert.Contains("The time you set is the current time", said)
             End If
         Next
+    End Sub
+
+    <Fact>
+    Public Sub The_software_engine_counts_a_12_AM_alarm_today_and_on_a_later_date_from_midnight()
+        Dim zone = Environment.GetEnvironmentVariable("TZ")
+        Try
+            ClockAt(0, 5)
+            ShowMain()
+            Ui.Run(Sub() Settings.kernelengine = False)
+            Assert.Equal("25 Minutes Remaining", AlarmSays(12, 30, "AM"))
+            Ui.Run(Sub() Main.dayofweek = Today.AddDays(1))
+            Assert.Equal("1465 Minutes Remaining", AlarmSays(12, 30, "AM"))
+        Finally
+            Environment.SetEnvironmentVariable("TZ", zone)
+            TimeZoneInfo.ClearCachedData()
+        End Try
     End Sub
 
     <Fact>

@@ -17,6 +17,20 @@ Public Class EngineTests
     End Sub
 
     <Fact>
+    Public Sub With_the_system_engine_picked_a_count_down_runs_on_the_kernel_engine_and_ends()
+        ShowMain()
+        Ui.Run(Sub()
+                   Settings.systemon = True
+                   Main.RadioButton2.Checked = True
+                   Main.NumericUpDown2.Value = 2
+                   Main.Button1.PerformClick()
+               End Sub)
+        Assert.Equal(60, Ui.Run(Function() Main.Timer1.Interval))
+        Dim ended = Ui.Shown(Of Timer.donemessage)(5)
+        Assert.Equal("The Timer has ended!", Text(Function() ended.TextBox1))
+    End Sub
+
+    <Fact>
     Public Sub The_kernel_engine_counts_once_for_each_new_second_of_the_tick_count()
         ShowMain()
         Ui.Run(Sub()

@@ -7,6 +7,7 @@ Public Class OptionsTests
                           stopbutton()
                           startbutton()
                           Main.Timer1.Enabled = False
+                          Main.ktemp1 = 0
                           For i = 1 To 3
                               Ui.Raise(Main.Timer1, "Tick", EventArgs.Empty)
                           Next
@@ -28,7 +29,7 @@ Public Class OptionsTests
         Assert.Equal("1", CountAfterThreeTicks())
         Ui.Run(Sub() Forms.Form3.RadioButton3.Checked = True)
         Assert.True(Ui.Run(Function() Settings.systemon))
-        Assert.Equal("0", CountAfterThreeTicks())
+        Assert.Equal("1", CountAfterThreeTicks())
         Ui.Run(Sub()
                    Forms.Form3.Button4.PerformClick()
                    Forms.Form3.Dispose()
