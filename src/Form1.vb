@@ -288,23 +288,6 @@ Partial Public Class Form1
                     End If
 
                 End If
-            ElseIf RadioButton2.Checked = True Then
-                ' In this mode the labels show the remaining components directly, without adding
-                ' the end-time values.
-                stimeleft = sendtime - Date.Now
-                Label2.Text = stimeleft.Seconds
-                Label1.Text = stimeleft.Minutes
-                Label11.Text = stimeleft.Hours
-
-                ' Percentage remaining, worked out the same way as for the first mode.
-                temp1 = (((stimeleft.Hours * 3600) + (stimeleft.Minutes * 60) + stimeleft.Seconds)) / ((NumericUpDown3.Value * 3600) + (NumericUpDown1.Value * 60) + (NumericUpDown2.Value)) * 100
-
-                If ((temp1) <= 100) And ((temp1) >= 0) Then
-
-                    ProgressBar1.Value = (temp1)
-
-                End If
-
             End If
         End If
     End Sub
