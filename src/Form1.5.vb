@@ -399,13 +399,15 @@ Partial Public Class Form1
                         temp4 = NumericUpDown1.Value - 720 - TimeOfDay.Minute
                         temp6 = (NumericUpDown3.Value * 60) - (TimeOfDay.Hour * 60)
                         temp7 = temp6 + temp4
-                        ' Share of the original span still left; the bar shows the part used.
-                        temp5 = (temp7 / temp3) * 100
+                        ' Share of the original span still left; the bar shows the part used. A span of 0, a run
+                        ' started in its end minute, leaves nothing, so the run ends on this pass.
+                        temp5 = If(temp3 = 0, 0, (temp7 / temp3) * 100)
                         If temp5 > 100 Or temp5 < 0 Then
                             Timer1.Enabled = False
                             Timer2.Enabled = False
                             MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Invalid PB val <0|>100.")
                             Me.Close()
+                            Exit Sub
                         End If
                         ProgressBar1.Value = 100 - temp5
                         ' Singular only for exactly one minute.
@@ -427,13 +429,14 @@ Partial Public Class Form1
                         temp4 = NumericUpDown1.Value - TimeOfDay.Minute
                         temp6 = (NumericUpDown3.Value * 60) - (TimeOfDay.Hour * 60)
                         temp7 = temp6 + temp4
-                        temp5 = (temp7 / temp3) * 100
+                        temp5 = If(temp3 = 0, 0, (temp7 / temp3) * 100)
                         If temp5 > 100 Or temp5 < 0 Then
                             Timer1.Enabled = False
                             Timer2.Enabled = False
 
                             MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Invalid PB val <0|>100.")
                             Me.Close()
+                            Exit Sub
                         End If
                         ProgressBar1.Value = 100 - temp5
                         If temp7 = 1 Then
@@ -472,6 +475,7 @@ Partial Public Class Form1
                             Timer1.Enabled = False
                             MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Invalid PB val <0|>100.")
                             Me.Close()
+                            Exit Sub
                         End If
                         ProgressBar1.Value = 100 - temp5
                         If temp7 = 1 Then
@@ -653,12 +657,13 @@ Partial Public Class Form1
                         End If
                     ElseIf RadioButton3.Checked = True Then
                         If ComboBox1.Text = "PM" Then
-                            ' End time and current time in minutes of the day; PM adds 720 to put
-                            ' the end on the 24-hour clock. Example: an end of 3:10 PM at 14:05
+                            ' End time and current time in minutes of the day; 12 counts as hour 0,
+                            ' PM adds 720 to put the end on the 24-hour clock, and each day to a
+                            ' later end date adds 1440. Example: an end of 3:10 PM today at 14:05
                             ' gives 190 - 845 + 720 = 65.
-                            warningtime = ((NumericUpDown1.Value + (NumericUpDown3.Value * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720
+                            warningtime = ((NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
                         Else
-                            warningtime = (NumericUpDown1.Value + (NumericUpDown3.Value * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))
+                            warningtime = (NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
                         End If
                         If warningtime = warning Then
                             Dialog2.Label1.Text = "Your Timer Will End In " & Chr(13) & Chr(10) & warning & " Min."
@@ -941,9 +946,9 @@ Partial Public Class Form1
                     End If
                 ElseIf RadioButton3.Checked = True Then
                     If ComboBox1.Text = "PM" Then
-                        warningtime = ((NumericUpDown1.Value + (NumericUpDown3.Value * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720
+                        warningtime = ((NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
                     Else
-                        warningtime = (NumericUpDown1.Value + (NumericUpDown3.Value * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))
+                        warningtime = (NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
                     End If
                     If warningtime = warning Then
                         Dialog2.Label1.Text = "Your Timer Will End In " & Chr(13) & Chr(10) & warning & " Min."

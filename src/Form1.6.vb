@@ -31,13 +31,13 @@ Partial Public Class Form1
                     ' again and ends at 4, a value no stage check matches.
                     If calibrated = 2 Then
                         ' This corrects the interval from the tick measured at stage 1. Example:
-                        ' 1050 ms gives (1000 - 1050) * 2 + 1000 = 900, and 960 ms gives (960 -
-                        ' 1000) / 2 + 1000 = 980. A tick of exactly 1000 leaves the interval as it
+                        ' 1050 ms gives (1000 - 1050) * 2 + 1000 = 900, and 960 ms gives (1000 -
+                        ' 960) / 2 + 1000 = 1020. A tick of exactly 1000 leaves the interval as it
                         ' is.
                         If resulttick > 1000 Then
                             Timer1.Interval = (1000 - resulttick) * 2 + 1000
                         ElseIf resulttick < 1000 Then
-                            Timer1.Interval = (resulttick - 1000) / 2 + 1000
+                            Timer1.Interval = (1000 - resulttick) / 2 + 1000
                         End If
                     End If
                     If calibrated = 3 Then
@@ -444,12 +444,14 @@ Partial Public Class Form1
                     temp4 = NumericUpDown1.Value - 720 - TimeOfDay.Minute
                     temp6 = (NumericUpDown3.Value * 60) - (TimeOfDay.Hour * 60)
                     temp7 = temp6 + temp4
-                    temp5 = ((temp7) / temp3) * 100
+                    ' A span of 0, a run started in its end minute, leaves nothing, so the run ends on this pass.
+                    temp5 = If(temp3 = 0, 0, ((temp7) / temp3) * 100)
                     If temp5 > 100 Or temp5 < 0 Then
                         Timer1.Enabled = False
                         Timer2.Enabled = False
                         MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Invalid PB val <0|>100.")
                         Me.Close()
+                        Exit Sub
                     End If
                     ProgressBar1.Value = 100 - temp5
                     If temp7 = 1 Then
@@ -472,12 +474,13 @@ Partial Public Class Form1
                     temp4 = NumericUpDown1.Value - TimeOfDay.Minute
                     temp6 = (NumericUpDown3.Value * 60) - (TimeOfDay.Hour * 60)
                     temp7 = temp6 + temp4
-                    temp5 = ((temp7) / temp3) * 100
+                    temp5 = If(temp3 = 0, 0, ((temp7) / temp3) * 100)
                     If temp5 > 100 Or temp5 < 0 Then
                         Timer1.Enabled = False
                         Timer2.Enabled = False
                         MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Invalid PB val <0|>100.")
                         Me.Close()
+                        Exit Sub
                     End If
                     ProgressBar1.Value = 100 - temp5
                     If temp7 = 1 Then
@@ -515,6 +518,7 @@ Partial Public Class Form1
                         Timer1.Enabled = False
                         MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Invalid PB val <0|>100.")
                         Me.Close()
+                        Exit Sub
                     End If
                     ProgressBar1.Value = 100 - temp5
                     If temp7 = 1 Then
@@ -697,11 +701,12 @@ Partial Public Class Form1
                     End If
                 ElseIf RadioButton3.Checked = True Then
                     If ComboBox1.Text = "PM" Then
-                        ' These are the minutes from now to the target time of day. For PM, 720
-                        ' moves the entry into the afternoon, as in the progress branches.
-                        warningtime = NumericUpDown1.Value + (NumericUpDown3.Value * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720
+                        ' These are the minutes from now to the target time of day. 12 counts as
+                        ' hour 0, for PM 720 moves the entry into the afternoon, and each day to a
+                        ' later target date adds 1440.
+                        warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
                     Else
-                        warningtime = NumericUpDown1.Value + (NumericUpDown3.Value * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60))
+                        warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
                     End If
                     If warningtime = warning Then
                         Dialog2.Label1.Text = "Your Timer Will End In " & vbCrLf & warning & " Min."
@@ -972,9 +977,9 @@ Partial Public Class Form1
                 End If
             ElseIf RadioButton3.Checked = True Then
                 If ComboBox1.Text = "PM" Then
-                    warningtime = NumericUpDown1.Value + (NumericUpDown3.Value * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720
+                    warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
                 Else
-                    warningtime = NumericUpDown1.Value + (NumericUpDown3.Value * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60))
+                    warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
                 End If
                 If warningtime = warning Then
                     Dialog2.Label1.Text = "Your Timer Will End In " & vbCrLf & warning & " Min."

@@ -77,6 +77,8 @@ Public Class Form2
                 Form1.Button6.Text = "Pause"
                 Button3.Text = "Pause"
                 Form1.paused = False
+                ' The system engine counts from the wall clock, so its end moves on by the time paused.
+                Form1.sendtime = Date.Now + Form1.stimeleft
             End If
         End If
     End Sub
@@ -147,8 +149,9 @@ Public Class Form2
                     Dialog1.Cancel_Button.Text = "Return To Normal/Mini Mode"
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
-                        ' OK here closes only this form. Button2's OK path closes Form1 as well.
+                        ' OK quits as Button2's OK path does: this form closes first, then Form1.
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         ' Cancel only closes the dialog and leaves both windows as they were.
                         ' Button2's Cancel path switches back to Form1.
@@ -198,6 +201,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -245,6 +249,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -290,6 +295,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -337,6 +343,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -382,6 +389,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -428,6 +436,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -473,6 +482,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -519,6 +529,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If
@@ -564,6 +575,7 @@ Public Class Form2
                     Dialog1.ShowDialog()
                     If Dialog1.DialogResult = Windows.Forms.DialogResult.OK Then
                         Me.Close()
+                        Form1.Close()
                     ElseIf Dialog1.DialogResult = Windows.Forms.DialogResult.Cancel Then
                         Dialog1.Close()
                     End If

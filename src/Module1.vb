@@ -414,6 +414,8 @@ Module Module1
             Form1.Button6.Text = "Pause"
             Form2.Button3.Text = "Pause"
             Form1.paused = False
+            ' The system engine counts from the wall clock, so its end moves on by the time paused.
+            Form1.sendtime = Date.Now + Form1.stimeleft
             ' Stores the resume moment in seconds. GetTickCount / 1000 uses floating division, so
             ' 12345678 ms becomes 12345.678.
             Form1.ktemp1 = (Form1.GetTickCount() / 1000)
@@ -460,6 +462,7 @@ Module Module1
             Form1.time = Nothing
             Form1.hour = Nothing
             Form1.running = False
+            Form1.paused = False
             Form1.RadioButton1.Enabled = True
             Form1.RadioButton2.Enabled = True
             Form1.RadioButton1.Checked = True
@@ -538,6 +541,7 @@ Module Module1
             Form1.time = Nothing
             Form1.hour = Nothing
             Form1.running = False
+            Form1.paused = False
             Form1.RadioButton1.Enabled = True
             Form1.Button12.Enabled = True
             Form1.RadioButton2.Enabled = True

@@ -58,7 +58,7 @@ Public Class AlarmTests
             Threading.Thread.Sleep(500)
         End While
         Dim offset = (hour * 60 + minute - (Date.UtcNow.Hour * 60 + Date.UtcNow.Minute) + 1440 + 720) Mod 1440 - 720
-        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "zone" & hour)).FullName
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "zone" & hour & "_" & minute)).FullName
         IO.File.WriteAllText(IO.Path.Combine(folder, "zone"), "Zone Test/Now " & If(offset < 0, "-", "") & (Math.Abs(offset) \ 60) & ":" & (Math.Abs(offset) Mod 60).ToString("00") & " - TST" & vbLf)
         Process.Start("/usr/sbin/zic", "-d " & folder & " " & IO.Path.Combine(folder, "zone")).WaitForExit()
         Environment.SetEnvironmentVariable("TZ", IO.Path.Combine(folder, "Test", "Now"))
@@ -112,6 +112,70 @@ Public Class AlarmTests
             Assert.Equal("25 Minutes Remaining", AlarmSays(12, 30, "AM"))
             Ui.Run(Sub() Main.dayofweek = Today.AddDays(1))
             Assert.Equal("1465 Minutes Remaining", AlarmSays(12, 30, "AM"))
+        Finally
+            Environment.SetEnvironmentVariable("TZ", zone)
+            TimeZoneInfo.ClearCachedData()
+        End Try
+    End Sub
+
+    ''' <summary>At 10:05, starts an alarm for hour:minute AM on the picked engine with Timer1 held, so the clock can move before its first pass.</summary>
+    Private Sub StartAt10_05(ByVal hour As Integer, ByVal minute As Integer, ByVal kernel As Boolean)
+        ClockAt(10, 5)
+        Ui.Run(Sub()
+                   Settings.kernelengine = kernel
+                   Main.RadioButton3.Checked = True
+                   Main.NumericUpDown3.Value = hour
+                   Main.NumericUpDown1.Value = minute
+                   Main.ComboBox1.Text = "AM"
+                   startbutton()
+                   Main.Timer1.Enabled = False
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub An_AM_alarm_whose_first_pass_falls_in_its_end_minute_ends_there_on_both_engines()
+        Dim zone = Environment.GetEnvironmentVariable("TZ")
+        Try
+            ShowMain()
+            For Each kernel In {True, False}
+                StartAt10_05(10, 6, kernel)
+                ClockAt(10, 6)
+                Ui.Run(Sub()
+                           Main.ktemp1 = 0
+                           Main.Timer1.Enabled = True
+                       End Sub)
+                Dim ended = Ui.Shown(Of Timer.donemessage)(5)
+                Ui.Run(Sub() ended.Close())
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("TZ", zone)
+            TimeZoneInfo.ClearCachedData()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub An_alarm_found_past_its_end_after_a_sleep_gives_the_fatal_message_and_closes_without_an_error()
+        Dim zone = Environment.GetEnvironmentVariable("TZ")
+        Try
+            ShowMain()
+            StartAt10_05(10, 30, True)
+            Ui.Run(Sub()
+                       Main.ktemp1 = 0
+                       Main.kernelengine()
+                   End Sub)
+            Assert.Equal("25 Minutes Remaining", Text(Function() Main.Label22))
+            ClockAt(10, 40)
+            Dim closing = Ui.Run(Function() Main)
+            Ui.Run(Sub()
+                       Main.ktemp1 = 0
+                       Main.Timer1.Enabled = True
+                   End Sub)
+            Ui.CloseMessage("Error Code: Invalid PB val")
+            Dim save = Ui.Shown(Of Timer.redundancymessage)()
+            Ui.Run(Sub() save.Cancel_Button.PerformClick())
+            Assert.True(Ui.WaitFor(Function() Closed(closing)))
+            Threading.Thread.Sleep(300)
+            Assert.Empty(Ui.TakeErrors())
         Finally
             Environment.SetEnvironmentVariable("TZ", zone)
             TimeZoneInfo.ClearCachedData()

@@ -24,6 +24,30 @@ Public Class CalibrationTests
     End Sub
 
     <Fact>
+    Public Sub A_tick_shorter_than_a_second_lengthens_the_interval()
+        ShowMain()
+        Ui.Run(Sub()
+                   settingsbutton()
+                   Forms.Form3.RadioButton1.Checked = True
+                   Forms.Form3.Button1.PerformClick()
+               End Sub)
+        Dim calibration = Ui.Shown(Of Timer.calibrateform)()
+        ' The engine's calls come 900 ms apart, as from a timer that runs fast.
+        Ui.Run(Sub()
+                   calibration.OK_Button.PerformClick()
+                   Main.Timer1.Enabled = False
+                   calibration.caltime = 1
+                   Main.softwareengine()
+               End Sub)
+        Threading.Thread.Sleep(900)
+        Ui.Run(Sub()
+                   Main.softwareengine()
+                   Main.softwareengine()
+               End Sub)
+        Assert.InRange(Ui.Run(Function() Main.Timer1.Interval), 1001, 1100)
+    End Sub
+
+    <Fact>
     Public Sub Calibrating_while_the_timer_runs_is_refused()
         ShowMain()
         Ui.Run(Sub()

@@ -55,6 +55,21 @@ Public Class CountUpTests
     End Sub
 
     <Fact>
+    Public Sub After_a_pause_reset_lets_the_next_start_begin_a_new_count_down()
+        ShowMain()
+        Dim started = Ui.Run(Function()
+                                 startbutton()
+                                 pausebutton()
+                                 resetbutton()
+                                 Main.RadioButton2.Checked = True
+                                 Main.NumericUpDown2.Value = 3
+                                 startbutton()
+                                 Return Main.Label2.Text & " " & Main.running
+                             End Function)
+        Assert.Equal("3 True", started)
+    End Sub
+
+    <Fact>
     Public Sub Stop_keeps_the_inputs_and_reset_clears_them_the_message_the_options_and_the_sound()
         ShowMain()
         Ui.Run(Sub()

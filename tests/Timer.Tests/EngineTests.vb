@@ -17,6 +17,24 @@ Public Class EngineTests
     End Sub
 
     <Fact>
+    Public Sub With_the_system_engine_a_pause_holds_the_count()
+        ShowMain()
+        Ui.Run(Sub()
+                   Settings.systemon = True
+                   Main.CheckBox1.Checked = True
+                   Main.NumericUpDown1.Value = 1
+                   Main.Button1.PerformClick()
+               End Sub)
+        Threading.Thread.Sleep(1500)
+        Ui.Run(Sub() Main.Button6.PerformClick())
+        Dim paused = CInt(Text(Function() Main.Label2))
+        Threading.Thread.Sleep(3000)
+        Ui.Run(Sub() Main.Button6.PerformClick())
+        Threading.Thread.Sleep(300)
+        Assert.InRange(CInt(Text(Function() Main.Label2)), paused, paused + 1)
+    End Sub
+
+    <Fact>
     Public Sub With_the_system_engine_picked_a_count_down_runs_on_the_kernel_engine_and_ends()
         ShowMain()
         Ui.Run(Sub()

@@ -27,7 +27,7 @@ Public Class ShutdownTests
         Environment.SetEnvironmentVariable("PATH", folder & ":" & searchPath)
         Try
             Dim warning = EndWithShutdown(True)
-            Dim closing = Main
+            Dim closing = Ui.Run(Function() Main)
             Assert.True(Ui.WaitFor(Function() warning.Label4.Text = "9", 3), "Timer3 counts down from 10")
             Ui.Post(Sub() warning.OK_Button.PerformClick())
             Assert.True(Ui.WaitFor(Function() File.Exists(recorder & ".log")))

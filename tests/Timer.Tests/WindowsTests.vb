@@ -47,7 +47,7 @@ Public Class WindowsTests
         Ui.Run(Sub() quit.Cancel_Button.PerformClick())
         Assert.True(Ui.WaitFor(Function() Main.Visible))
         Assert.Equal("Return To Normal Mode", Text(Function() Forms.Dialog1.Cancel_Button))
-        Dim closing = Main
+        Dim closing = Ui.Run(Function() Main)
         Ui.Post(Sub() Main.trayexit.PerformClick())
         Dim sure = Ui.Shown(Of Timer.Dialog1)()
         Ui.Run(Sub() sure.OK_Button.PerformClick())
@@ -78,7 +78,7 @@ Public Class WindowsTests
     <Fact>
     Public Sub Quit_closes_and_key_C_and_the_mini_window_ask_first()
         ShowMain()
-        Dim quitting = Main
+        Dim quitting = Ui.Run(Function() Main)
         Ui.Run(Sub() quitting.Button4.PerformClick())
         Assert.True(Ui.WaitFor(Function() Closed(quitting)))
         ' The tray icon goes with the window; one left over keeps the process alive on a desktop with a tray.
@@ -95,7 +95,7 @@ Public Class WindowsTests
 
         Ui.Fresh()
         ShowMain()
-        Dim closing = Main
+        Dim closing = Ui.Run(Function() Main)
         Ui.Post(Sub()
                     minimodebutton()
                     Ui.Raise(Forms.Form2.Button2, "Click", EventArgs.Empty)
@@ -103,6 +103,19 @@ Public Class WindowsTests
         Dim sure = Ui.Shown(Of Timer.Dialog1)()
         Ui.Run(Sub() sure.OK_Button.PerformClick())
         Assert.True(Ui.WaitFor(Function() Closed(closing) And Not Forms.Form2.Visible))
+
+        ' Key C in the mini window quits the hidden main window too.
+        Ui.Fresh()
+        ShowMain()
+        Dim keyed = Ui.Run(Function() Main)
+        Ui.Post(Sub()
+                    Main.CheckBox3.Checked = True
+                    minimodebutton()
+                    Ui.Raise(Forms.Form2.Button1, "KeyUp", New KeyEventArgs(Keys.C))
+                End Sub)
+        Dim quit = Ui.Shown(Of Timer.Dialog1)()
+        Ui.Run(Sub() quit.OK_Button.PerformClick())
+        Assert.True(Ui.WaitFor(Function() keyed.IsDisposed))
     End Sub
 
     <Fact>
