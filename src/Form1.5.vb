@@ -467,6 +467,7 @@ Partial Public Class Form1
                             Timer2.Enabled = False
                             MsgBox("There has been a fatal error, sorry. Please contact Mark Ralvimex, and he will look into the problem as soon as possible. Sorry for any inconvenience. The application will now terminate. " & vbCrLf & vbCrLf & "Error Code: Engine Attempted to Divide by Zero.")
                             Me.Close()
+                            Exit Sub
                         Else
                             temp5 = (temp7 / temp3) * 100
                         End If

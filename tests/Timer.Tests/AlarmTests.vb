@@ -118,15 +118,15 @@ Public Class AlarmTests
         End Try
     End Sub
 
-    ''' <summary>At 10:05, starts an alarm for hour:minute AM on the picked engine with Timer1 held, so the clock can move before its first pass.</summary>
-    Private Sub StartAt10_05(ByVal hour As Integer, ByVal minute As Integer, ByVal kernel As Boolean)
-        ClockAt(10, 5)
+    ''' <summary>At clockHour:05, starts an alarm for hour:minute on the picked engine with Timer1 held, so the clock can move before its first pass.</summary>
+    Private Sub StartAtFive(ByVal clockHour As Integer, ByVal hour As Integer, ByVal minute As Integer, ByVal ampm As String, ByVal kernel As Boolean)
+        ClockAt(clockHour, 5)
         Ui.Run(Sub()
                    Settings.kernelengine = kernel
                    Main.RadioButton3.Checked = True
                    Main.NumericUpDown3.Value = hour
                    Main.NumericUpDown1.Value = minute
-                   Main.ComboBox1.Text = "AM"
+                   Main.ComboBox1.Text = ampm
                    startbutton()
                    Main.Timer1.Enabled = False
                End Sub)
@@ -138,7 +138,7 @@ Public Class AlarmTests
         Try
             ShowMain()
             For Each kernel In {True, False}
-                StartAt10_05(10, 6, kernel)
+                StartAtFive(10, 10, 6, "AM", kernel)
                 ClockAt(10, 6)
                 Ui.Run(Sub()
                            Main.ktemp1 = 0
@@ -154,11 +154,11 @@ Public Class AlarmTests
     End Sub
 
     <Fact>
-    Public Sub An_alarm_found_past_its_end_after_a_sleep_gives_the_fatal_message_and_closes_without_an_error()
+    Public Sub The_fatal_messages_of_an_alarm_past_its_end_or_with_no_span_close_the_window_and_nothing_more()
         Dim zone = Environment.GetEnvironmentVariable("TZ")
         Try
             ShowMain()
-            StartAt10_05(10, 30, True)
+            StartAtFive(10, 10, 30, "AM", True)
             Ui.Run(Sub()
                        Main.ktemp1 = 0
                        Main.kernelengine()
@@ -176,6 +176,23 @@ Public Class AlarmTests
             Assert.True(Ui.WaitFor(Function() Closed(closing)))
             Threading.Thread.Sleep(300)
             Assert.Empty(Ui.TakeErrors())
+
+            ' A PM alarm whose first pass falls in its end minute stops at its own message too.
+            Ui.Fresh()
+            ShowMain()
+            StartAtFive(22, 10, 6, "PM", True)
+            ClockAt(22, 6)
+            Dim stopping = Ui.Run(Function() Main)
+            Ui.Run(Sub()
+                       Main.ktemp1 = 0
+                       Main.Timer1.Enabled = True
+                   End Sub)
+            Ui.CloseMessage("Error Code: Engine Attempted to Divide by Zero")
+            Dim notSaved = Ui.Shown(Of Timer.redundancymessage)()
+            Ui.Run(Sub() notSaved.Cancel_Button.PerformClick())
+            Assert.True(Ui.WaitFor(Function() Closed(stopping)))
+            Threading.Thread.Sleep(300)
+            Assert.Empty(Ui.OpenWindows().OfType(Of Timer.donemessage))
         Finally
             Environment.SetEnvironmentVariable("TZ", zone)
             TimeZoneInfo.ClearCachedData()
