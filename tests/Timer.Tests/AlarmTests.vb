@@ -132,6 +132,25 @@ Public Class AlarmTests
                End Sub)
     End Sub
 
+    ''' <summary>Puts the clock at hour:minute and lets Timer1 tick again, as after a sleep.</summary>
+    Private Sub TickAt(ByVal hour As Integer, ByVal minute As Integer)
+        ClockAt(hour, minute)
+        Ui.Run(Sub()
+                   Main.ktemp1 = 0
+                   Main.Timer1.Enabled = True
+               End Sub)
+    End Sub
+
+    ''' <summary>Closes the fatal message that says the text, answers No to saving the alarm and waits for the main window to close.</summary>
+    Private Sub CloseFatal(ByVal text As String)
+        Dim closing = Ui.Run(Function() Main)
+        Ui.CloseMessage(text)
+        Dim notSaved = Ui.Shown(Of Timer.redundancymessage)()
+        Ui.Run(Sub() notSaved.Cancel_Button.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Closed(closing)))
+        Threading.Thread.Sleep(300)
+    End Sub
+
     <Fact>
     Public Sub An_AM_alarm_whose_first_pass_falls_in_its_end_minute_ends_there_on_both_engines()
         Dim zone = Environment.GetEnvironmentVariable("TZ")
@@ -139,11 +158,7 @@ Public Class AlarmTests
             ShowMain()
             For Each kernel In {True, False}
                 StartAtFive(10, 10, 6, "AM", kernel)
-                ClockAt(10, 6)
-                Ui.Run(Sub()
-                           Main.ktemp1 = 0
-                           Main.Timer1.Enabled = True
-                       End Sub)
+                TickAt(10, 6)
                 Dim ended = Ui.Shown(Of Timer.donemessage)(5)
                 Ui.Run(Sub() ended.Close())
             Next
@@ -164,34 +179,16 @@ Public Class AlarmTests
                        Main.kernelengine()
                    End Sub)
             Assert.Equal("25 Minutes Remaining", Text(Function() Main.Label22))
-            ClockAt(10, 40)
-            Dim closing = Ui.Run(Function() Main)
-            Ui.Run(Sub()
-                       Main.ktemp1 = 0
-                       Main.Timer1.Enabled = True
-                   End Sub)
-            Ui.CloseMessage("Error Code: Invalid PB val")
-            Dim save = Ui.Shown(Of Timer.redundancymessage)()
-            Ui.Run(Sub() save.Cancel_Button.PerformClick())
-            Assert.True(Ui.WaitFor(Function() Closed(closing)))
-            Threading.Thread.Sleep(300)
+            TickAt(10, 40)
+            CloseFatal("Error Code: Invalid PB val")
             Assert.Empty(Ui.TakeErrors())
 
             ' A PM alarm whose first pass falls in its end minute stops at its own message too.
             Ui.Fresh()
             ShowMain()
             StartAtFive(22, 10, 6, "PM", True)
-            ClockAt(22, 6)
-            Dim stopping = Ui.Run(Function() Main)
-            Ui.Run(Sub()
-                       Main.ktemp1 = 0
-                       Main.Timer1.Enabled = True
-                   End Sub)
-            Ui.CloseMessage("Error Code: Engine Attempted to Divide by Zero")
-            Dim notSaved = Ui.Shown(Of Timer.redundancymessage)()
-            Ui.Run(Sub() notSaved.Cancel_Button.PerformClick())
-            Assert.True(Ui.WaitFor(Function() Closed(stopping)))
-            Threading.Thread.Sleep(300)
+            TickAt(22, 6)
+            CloseFatal("Error Code: Engine Attempted to Divide by Zero")
             Assert.Empty(Ui.OpenWindows().OfType(Of Timer.donemessage))
         Finally
             Environment.SetEnvironmentVariable("TZ", zone)

@@ -1,15 +1,20 @@
 Public Class CalibrationTests
     Inherits ProgramTest
 
-    <Fact>
-    Public Sub Calibration_measures_the_ticks_and_Save_and_Exit_keeps_the_interval_that_start_uses()
+    ''' <summary>Opens the calibration window from Options with the software engine picked.</summary>
+    Private Function OpenCalibration() As Timer.calibrateform
         ShowMain()
         Ui.Run(Sub()
                    settingsbutton()
                    Forms.Form3.RadioButton1.Checked = True
                    Forms.Form3.Button1.PerformClick()
                End Sub)
-        Dim calibration = Ui.Shown(Of Timer.calibrateform)()
+        Return Ui.Shown(Of Timer.calibrateform)()
+    End Function
+
+    <Fact>
+    Public Sub Calibration_measures_the_ticks_and_Save_and_Exit_keeps_the_interval_that_start_uses()
+        Dim calibration = OpenCalibration()
         Ui.Run(Sub() calibration.OK_Button.PerformClick())
         Ui.CloseMessage("Calibration Complete", 20)
         Assert.True(Ui.WaitFor(Function() calibration.OK_Button.Text = "Calibrate Again"))
@@ -25,13 +30,7 @@ Public Class CalibrationTests
 
     <Fact>
     Public Sub A_tick_shorter_than_a_second_lengthens_the_interval()
-        ShowMain()
-        Ui.Run(Sub()
-                   settingsbutton()
-                   Forms.Form3.RadioButton1.Checked = True
-                   Forms.Form3.Button1.PerformClick()
-               End Sub)
-        Dim calibration = Ui.Shown(Of Timer.calibrateform)()
+        Dim calibration = OpenCalibration()
         ' The engine's calls come 900 ms apart, as from a timer that runs fast.
         Ui.Run(Sub()
                    calibration.OK_Button.PerformClick()
