@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "Global Variables [PARTIAL: ALL]"
+#Region "Global Variables"
     Public warning As Decimal
     Public warningtime As Decimal
     Public first As Boolean = True
