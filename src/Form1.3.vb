@@ -11,7 +11,6 @@ Partial Public Class Form1
     Public starttick As Integer
     Public endtick As Integer
     Public resulttick As Integer
-    Public d As Long
     Public ktemp1 As Decimal
     Public ktemp2 As Decimal
     Public firstmessage As Boolean = True

@@ -15,8 +15,7 @@ Partial Public Class Form1
         ' GetTickCount is in milliseconds. CLng rounds to the nearest whole number rather than
         ' truncating, so the value steps at the half-second, e.g. 12400 ms gives 12 and 12600 ms
         ' gives 13.
-        d = CLng(GetTickCount() / 1000)
-        ktemp2 = Math.Round(CDec(d), 0)
+        ktemp2 = CLng(GetTickCount() / 1000)
 
         ' ktemp1 holds the second recorded at the end of the previous pass; only a larger value
         ' lets the body run.
@@ -676,7 +675,6 @@ Partial Public Class Form1
             End If
 
 
-            Dim ex As Exception
             ' End on a later date. Label26 holds the days between Today and the end date, and its
             ' text is used as a number in the sums below, so it must hold only that count.
             If dayofweek > Today And RadioButton3.Checked = True Then
@@ -790,7 +788,7 @@ Partial Public Class Form1
                         ' the message below still shows.
                         Try
                             SplashScreen1.Close()
-                        Catch ex
+                        Catch ex As Exception
 
                         End Try
 
@@ -1007,8 +1005,7 @@ Partial Public Class Form1
         ' The second is read again after all the work, not reused from the top. A pass that runs
         ' past a second boundary, for example while a modal dialog is open, therefore does not
         ' make the very next call count another second.
-        d = CLng(GetTickCount() / 1000)
-        ktemp1 = Math.Round(CDec(d), 0)
+        ktemp1 = CLng(GetTickCount() / 1000)
 
     End Sub
 

@@ -1,6 +1,3 @@
-Imports System.Security.AccessControl
-Imports System.Runtime.InteropServices
-
 Partial Public Class Form1
 
 

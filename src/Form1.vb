@@ -19,7 +19,6 @@ Partial Public Class Form1
     Public anim As Decimal
     Public errorrep As Integer
     Public traymin As Boolean
-    Public tod As Date
     Public donetimer As Boolean
     Public shutoff As Boolean
     Public shutval As Integer = 10
@@ -410,8 +409,6 @@ Partial Public Class Form1
         trayabout.Text = "About"
         trayexit.Text = "Exit"
 
-
-        tod = TimeOfDay
 
 
         Label24.Text = TimeOfDay
