@@ -419,15 +419,15 @@ Partial Public Class Form1
 
     Private Sub MonthCalendar1_DateSelected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateSelected
         ' SelectionEnd is the last day of the selected range, so a range keeps its end date.
-        ' Converting to the short date string and back drops any time of day, so dayofweek holds
+        ' Converting to the short date string and back drops any time of day, so alarmdate holds
         ' midnight and compares cleanly with Today. Both steps use the current culture's date
         ' format.
-        dayofweek = CDate(MonthCalendar1.SelectionEnd.ToShortDateString)
+        alarmdate = CDate(MonthCalendar1.SelectionEnd.ToShortDateString)
         ' The test is strict, so Today itself is accepted. Picking yesterday resets to Today,
         ' while picking Today keeps it.
-        If dayofweek < Today Then
+        If alarmdate < Today Then
             MsgBox("The Date you selected was in the past. You must select a date in the future. The date has been reset to today.")
-            dayofweek = Today
+            alarmdate = Today
         End If
     End Sub
     Private Sub MonthCalendar1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MonthCalendar1.MouseLeave

@@ -384,7 +384,7 @@ Partial Public Class Form1
                     My.Settings.redundant = False
                 End If
                 ' End time on the same day; an end on a later date is handled further down.
-                If dayofweek = Today.ToShortDateString Then
+                If alarmdate = Today.ToShortDateString Then
 
                     ' 12 AM is hour 0: subtracting 720 and adding 12 * 60 cancel out, leaving the
                     ' minutes after midnight.
@@ -661,9 +661,9 @@ Partial Public Class Form1
                             ' PM adds 720 to put the end on the 24-hour clock, and each day to a
                             ' later end date adds 1440. Example: an end of 3:10 PM today at 14:05
                             ' gives 190 - 845 + 720 = 65.
-                            warningtime = ((NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
+                            warningtime = ((NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720 + ((alarmdate - Today).TotalDays * 24 * 60)
                         Else
-                            warningtime = (NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
+                            warningtime = (NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60)) + ((alarmdate - Today).TotalDays * 24 * 60)
                         End If
                         If warningtime = warning Then
                             Dialog2.Label1.Text = "Your Timer Will End In " & Chr(13) & Chr(10) & warning & " Min."
@@ -677,8 +677,8 @@ Partial Public Class Form1
 
             ' End on a later date. Label26 holds the days between Today and the end date, and its
             ' text is used as a number in the sums below, so it must hold only that count.
-            If dayofweek > Today And RadioButton3.Checked = True Then
-                Label26.Text = (dayofweek - Today).TotalDays
+            If alarmdate > Today And RadioButton3.Checked = True Then
+                Label26.Text = (alarmdate - Today).TotalDays
                 If ComboBox1.Text = "AM" And NumericUpDown3.Value = 12 Then
                     ' Each day adds 24 * 60 = 1440 minutes. For 12 AM the hour contributes 0 (12 -
                     ' 12), so the end is the day offset plus the minutes.
@@ -830,7 +830,7 @@ Partial Public Class Form1
                     End If
                 End If
 
-                If temp5 = 0 And dayofweek = Today Then
+                If temp5 = 0 And alarmdate = Today Then
                     If message = True Then
                         donetimer = True
                         Timer1.Enabled = False
@@ -945,9 +945,9 @@ Partial Public Class Form1
                     End If
                 ElseIf RadioButton3.Checked = True Then
                     If ComboBox1.Text = "PM" Then
-                        warningtime = ((NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
+                        warningtime = ((NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60))) + 720 + ((alarmdate - Today).TotalDays * 24 * 60)
                     Else
-                        warningtime = (NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
+                        warningtime = (NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60)) - (TimeOfDay.Minute + (TimeOfDay.Hour * 60)) + ((alarmdate - Today).TotalDays * 24 * 60)
                     End If
                     If warningtime = warning Then
                         Dialog2.Label1.Text = "Your Timer Will End In " & Chr(13) & Chr(10) & warning & " Min."

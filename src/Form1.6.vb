@@ -430,7 +430,7 @@ Partial Public Class Form1
             End If
             ' This region handles a target on the same day; later dates are handled in the
             ' day-of-week region below.
-            If dayofweek = Today.ToShortDateString Then
+            If alarmdate = Today.ToShortDateString Then
                 If ComboBox1.Text = "AM" And NumericUpDown3.Value = 12 Then
                     temp1 = NumericUpDown1.Value - 720 + (NumericUpDown3.Value * 60)
                     If first = True Then
@@ -702,9 +702,9 @@ Partial Public Class Form1
                         ' These are the minutes from now to the target time of day. 12 counts as
                         ' hour 0, for PM 720 moves the entry into the afternoon, and each day to a
                         ' later target date adds 1440.
-                        warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
+                        warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720 + ((alarmdate - Today).TotalDays * 24 * 60)
                     Else
-                        warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
+                        warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + ((alarmdate - Today).TotalDays * 24 * 60)
                     End If
                     If warningtime = warning Then
                         Dialog2.Label1.Text = "Your Timer Will End In " & vbCrLf & warning & " Min."
@@ -720,8 +720,8 @@ Partial Public Class Form1
 #Region "Day of Week Timer Subcode"
         ' The target is on a later date. Label26 holds the days between the target date and today,
         ' and each branch adds Label26 * 24 * 60 minutes to both the span and the remaining time.
-        If dayofweek > Today And RadioButton3.Checked = True Then
-            Label26.Text = (dayofweek - Today).TotalDays
+        If alarmdate > Today And RadioButton3.Checked = True Then
+            Label26.Text = (alarmdate - Today).TotalDays
             If ComboBox1.Text = "AM" And NumericUpDown3.Value = 12 Then
                 temp1 = NumericUpDown3.Value - 12 + (Label26.Text * 24 * 60) + NumericUpDown1.Value
                 If first = True Then
@@ -859,7 +859,7 @@ Partial Public Class Form1
                     Form2.Label20.Text = "Error"
                 End If
             End If
-            If temp5 = 0 And dayofweek = Today Then
+            If temp5 = 0 And alarmdate = Today Then
                 If message = True Then
                     donetimer = True
                     Timer1.Enabled = False
@@ -975,9 +975,9 @@ Partial Public Class Form1
                 End If
             ElseIf RadioButton3.Checked = True Then
                 If ComboBox1.Text = "PM" Then
-                    warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720 + ((dayofweek - Today).TotalDays * 24 * 60)
+                    warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + 720 + ((alarmdate - Today).TotalDays * 24 * 60)
                 Else
-                    warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + ((dayofweek - Today).TotalDays * 24 * 60)
+                    warningtime = NumericUpDown1.Value + ((NumericUpDown3.Value Mod 12) * 60) - ((TimeOfDay.Minute) + (TimeOfDay.Hour * 60)) + ((alarmdate - Today).TotalDays * 24 * 60)
                 End If
                 If warningtime = warning Then
                     Dialog2.Label1.Text = "Your Timer Will End In " & vbCrLf & warning & " Min."

@@ -23,7 +23,7 @@ Partial Public Class Form1
     Public shutoff As Boolean
     Public shutval As Integer = 10
     Public forceshutdown As Boolean
-    Public dayofweek As Date
+    Public alarmdate As Date
 
     Public stimeleft As TimeSpan
     Public sendtime As DateTime
@@ -365,7 +365,7 @@ Partial Public Class Form1
                 My.Settings.redhour = NumericUpDown3.Value
                 My.Settings.redampm = ComboBox1.Text
                 My.Settings.redmessage = TextBox1.Text
-                My.Settings.redday = dayofweek
+                My.Settings.redday = alarmdate
                 My.Settings.redundant = True
             End If
         End If
@@ -387,7 +387,7 @@ Partial Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Starts as today. This is replaced by the saved day when a pending alarm is restored
         ' below.
-        dayofweek = Today
+        alarmdate = Today
         BackColor = My.Settings.backcolour
         Form2.BackColor = My.Settings.backcolour
         Form3.BackColor = My.Settings.backcolour
@@ -441,7 +441,7 @@ Partial Public Class Form1
             ' Setting this while not running raises TextChanged, which sets message to True for
             ' real text before startbutton runs.
             TextBox1.Text = My.Settings.redmessage
-            dayofweek = My.Settings.redday
+            alarmdate = My.Settings.redday
             startbutton()
 
 

@@ -234,10 +234,10 @@ Module Module1
                     resetbutton()
                 Else
 
-                    ' dayofweek holds the alarm date. A later date switches to the smaller 36 pt
+                    ' A later alarmdate than today switches to the smaller 36 pt
                     ' layout with "Days Remaining:". Today keeps the 48 pt layout with the seconds
                     ' caption hidden.
-                    If Form1.dayofweek > Today Then
+                    If Form1.alarmdate > Today Then
                         Form1.Label19.Font = New Font("Microsoft Sans Serif", 36, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                         Form2.Label7.Font = New Font("Microsoft Sans Serif", 36, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                         Form1.Label5.Left = 340
@@ -247,7 +247,7 @@ Module Module1
                     End If
 
 
-                    If Form1.dayofweek = Today Then
+                    If Form1.alarmdate = Today Then
                         Form1.Label19.Font = New Font("Microsoft Sans Serif", 48, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                         Form2.Label7.Font = New Font("Microsoft Sans Serif", 48, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                         Form1.Label5.Left = 289
@@ -440,7 +440,7 @@ Module Module1
         If Form1.RadioButton3.Checked = True Then ' this code is the reset for the alarm
             ' An alarm reset brings the alarm date back to today, so the next alarm starts in the
             ' single-day layout.
-            Form1.dayofweek = Today
+            Form1.alarmdate = Today
             Form1.message = False
             Form1.Timer1.Enabled = False
             Form1.Timer2.Enabled = False
@@ -610,7 +610,7 @@ Module Module1
         Form2.Show()
         Form1.firstload = True
         If Form2.Visible = True And Form1.RadioButton3.Checked = True Then
-            If Form1.dayofweek > Today Then
+            If Form1.alarmdate > Today Then
                 Form2.Label26.Font = New Font("Microsoft Sans Serif", 36, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                 Form2.Label26.Show()
                 Form2.Label5.Text = "Days Remaining:"
@@ -618,7 +618,7 @@ Module Module1
             End If
 
 
-            If Form1.dayofweek = Today Then
+            If Form1.alarmdate = Today Then
                 Form2.Label26.Font = New Font("Microsoft Sans Serif", 48, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
                 Form2.Label26.Hide()
                 Form2.Label5.Text = "Seconds:"

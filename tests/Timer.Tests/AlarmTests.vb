@@ -110,7 +110,7 @@ Public Class AlarmTests
             ShowMain()
             Ui.Run(Sub() Settings.kernelengine = False)
             Assert.Equal("25 Minutes Remaining", AlarmSays(12, 30, "AM"))
-            Ui.Run(Sub() Main.dayofweek = Today.AddDays(1))
+            Ui.Run(Sub() Main.alarmdate = Today.AddDays(1))
             Assert.Equal("1465 Minutes Remaining", AlarmSays(12, 30, "AM"))
         Finally
             Environment.SetEnvironmentVariable("TZ", zone)
@@ -220,9 +220,9 @@ Public Class AlarmTests
                    End Sub
         pick(Today.AddDays(-1))
         Ui.CloseMessage("The Date you selected was in the past")
-        Assert.True(Ui.WaitFor(Function() Main.dayofweek = Today))
+        Assert.True(Ui.WaitFor(Function() Main.alarmdate = Today))
         pick(Today.AddDays(1))
-        Assert.True(Ui.WaitFor(Function() Main.dayofweek = Today.AddDays(1)))
+        Assert.True(Ui.WaitFor(Function() Main.alarmdate = Today.AddDays(1)))
         Dim said = AlarmSays(11, 30, "AM")
         Assert.Contains("(with 1 Day) Remaining", said)
     End Sub
