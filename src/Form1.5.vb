@@ -20,20 +20,20 @@ Partial Public Class Form1
         ' ktemp1 holds the second recorded at the end of the previous pass; only a larger value
         ' lets the body run.
         If ktemp2 > ktemp1 Then
-            ' Count-up mode: time, min and hour are seconds, minutes and hours, each carried at
+            ' Count-up mode: sec, min and hour are seconds, minutes and hours, each carried at
             ' 60; hours have no upper limit.
             If RadioButton1.Checked = True Then
 
-                time = time + 1
-                If time > 59 Then
-                    time = 0
+                sec = sec + 1
+                If sec > 59 Then
+                    sec = 0
                     min = min + 1
                     If min > 59 Then
                         min = 0
                         hour = hour + 1
                     End If
                 End If
-                Label2.Text = time
+                Label2.Text = sec
                 Label1.Text = min
                 Label11.Text = hour
                 ' Without an end time (CheckBox1 clear) count-up never ends and the progress bar
@@ -84,7 +84,7 @@ Partial Public Class Form1
                     ' The end is compared against the inputs as they are now, so changing them
                     ' mid-run moves the end point. Seconds must match exactly; the body runs once
                     ' per second, so each value is seen.
-                    If time = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
+                    If sec = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
                         ' message selects the closing text: True shows the user's text from
                         ' TextBox1, False shows a fixed text. The two branches are otherwise the
                         ' same and must be kept in step.
@@ -147,7 +147,7 @@ Partial Public Class Form1
                             Label18.Hide()
                             min = 0
                             hour = 0
-                            time = 0
+                            sec = 0
                             Label1.Text = "0"
                             Label2.Text = "0"
                             Label11.Text = "0"
@@ -195,7 +195,7 @@ Partial Public Class Form1
                             min = 0
                             hour = 0
                             running = False
-                            time = 0
+                            sec = 0
                             Label1.Text = "0"
                             Label2.Text = "0"
                             Label11.Text = "0"
@@ -209,7 +209,7 @@ Partial Public Class Form1
             ElseIf RadioButton2.Checked = True Then
 
                 'reverse
-                Label2.Text = time
+                Label2.Text = sec
                 ' Count-down mode: the labels show the remaining time before this second is taken
                 ' off. A start of 0:00:02 shows 2, then 1, then 0, and the run ends on the pass
                 ' that shows 0.
@@ -252,7 +252,7 @@ Partial Public Class Form1
                 End If
                 ' The zero check comes before the decrement below, so the end is detected on the
                 ' pass that shows 0:00:00.
-                If min = 0 And time = 0 And hour = 0 Then
+                If min = 0 And sec = 0 And hour = 0 Then
                     Timer1.Enabled = False
                     Timer2.Enabled = False
                     ' Same end steps as in count-up mode; the two branches differ only in the
@@ -296,7 +296,7 @@ Partial Public Class Form1
                         min = 0
                         running = False
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label1.Text = "0"
                         Label2.Text = "0"
                         Label11.Text = "0"
@@ -344,7 +344,7 @@ Partial Public Class Form1
                         min = 0
                         hour = 0
                         running = False
-                        time = 0
+                        sec = 0
                         Label1.Text = "0"
                         Label2.Text = "0"
                         Label11.Text = "0"
@@ -357,20 +357,20 @@ Partial Public Class Form1
                 ' Borrows from minutes and then hours, e.g. 0:05:00 becomes 0:04:59. When min is 0
                 ' but hour is above 0, the last test borrows both at once, so 1:00:00 becomes
                 ' 0:59:59.
-                time = time - 1
+                sec = sec - 1
 
-                If time < 0 And min > 0 Then
+                If sec < 0 And min > 0 Then
                     min = min - 1
-                    time = 59
+                    sec = 59
                 End If
                 If min < 0 And hour > 0 Then
                     hour = hour - 1
                     min = 59
                 End If
-                If time < 0 And min = 0 And hour > 0 Then
+                If sec < 0 And min = 0 And hour > 0 Then
                     hour = hour - 1
                     min = 59
-                    time = 59
+                    sec = 59
                 End If
             End If
             ' Clock-time mode works in whole minutes of the day. temp3, the full span from start
@@ -515,7 +515,7 @@ Partial Public Class Form1
                         min = 0
                         running = False
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label19.Text = ""
                         ComboBox1.Enabled = True
                         ProgressBar1.Value = 0
@@ -575,7 +575,7 @@ Partial Public Class Form1
                             min = 0
                             running = False
                             hour = 0
-                            time = 0
+                            sec = 0
                             Label19.Text = ""
                             ComboBox1.Enabled = True
                             ProgressBar1.Value = 0
@@ -623,7 +623,7 @@ Partial Public Class Form1
                             min = 0
                             running = False
                             hour = 0
-                            time = 0
+                            sec = 0
                             Label19.Text = ""
                             ProgressBar1.Value = 0
                             Label20.Text = "Not Running"
@@ -815,7 +815,7 @@ Partial Public Class Form1
                     min = 0
                     running = False
                     hour = 0
-                    time = 0
+                    sec = 0
                     Label19.Text = ""
                     ComboBox1.Enabled = True
                     ProgressBar1.Value = 0
@@ -871,7 +871,7 @@ Partial Public Class Form1
                         min = 0
                         running = False
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label19.Text = ""
                         ComboBox1.Enabled = True
                         ProgressBar1.Value = 0
@@ -919,7 +919,7 @@ Partial Public Class Form1
                         min = 0
                         running = False
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label19.Text = ""
                         ProgressBar1.Value = 0
                         Label20.Text = "Not Running"

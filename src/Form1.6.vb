@@ -90,18 +90,18 @@ Partial Public Class Form1
 #Region "Main Timer Subcode"
         'For Main Timer
         If RadioButton1.Checked Then
-            ' Count-up: time holds seconds and rolls into min at 60, and min rolls into hour at
+            ' Count-up: sec holds seconds and rolls into min at 60, and min rolls into hour at
             ' 60. Example: 0:59:59 plus one step gives 1:00:00.
-            time = time + 1
-            If time > 59 Then
-                time = 0
+            sec = sec + 1
+            If sec > 59 Then
+                sec = 0
                 min = min + 1
                 If min > 59 Then
                     min = 0
                     hour = hour + 1
                 End If
             End If
-            Label2.Text = time
+            Label2.Text = sec
             Label1.Text = min
             Label11.Text = hour
             ' The end-time checks run only while CheckBox1 is ticked; without it the count-up
@@ -147,7 +147,7 @@ Partial Public Class Form1
                 End If
                 ' The end is an exact match. Counting advances one second per step, so the target
                 ' second is matched once.
-                If time = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
+                If sec = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
                     ' The two branches differ only in the text shown. With message True the user's
                     ' own text from TextBox1 is shown, otherwise a fixed message.
                     If message = True Then
@@ -200,7 +200,7 @@ Partial Public Class Form1
                         Label18.Hide()
                         min = 0
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label1.Text = "0"
                         Label2.Text = "0"
                         Label11.Text = "0"
@@ -248,7 +248,7 @@ Partial Public Class Form1
                         min = 0
                         hour = 0
                         running = False
-                        time = 0
+                        sec = 0
                         Label1.Text = "0"
                         Label2.Text = "0"
                         Label11.Text = "0"
@@ -263,7 +263,7 @@ Partial Public Class Form1
             ' Count-down writes the display before the decrement at the end of this block. Each
             ' step therefore shows the value it started with, and 0:00:00 appears on the step that
             ' finishes.
-            Label2.Text = time
+            Label2.Text = sec
             Label1.Text = min
             Label11.Text = hour
             temp1 = Label1.Text
@@ -303,7 +303,7 @@ Partial Public Class Form1
             ElseIf errorrep <= 0 Then
                 ProgressBar1.Value = 100 - temp3
             End If
-            If min = 0 And time = 0 And hour = 0 Then
+            If min = 0 And sec = 0 And hour = 0 Then
                 Timer1.Enabled = False
                 Timer2.Enabled = False
                 If message = True Then
@@ -343,7 +343,7 @@ Partial Public Class Form1
                     min = 0
                     running = False
                     hour = 0
-                    time = 0
+                    sec = 0
                     Label1.Text = "0"
                     Label2.Text = "0"
                     Label11.Text = "0"
@@ -389,7 +389,7 @@ Partial Public Class Form1
                     min = 0
                     hour = 0
                     running = False
-                    time = 0
+                    sec = 0
                     Label1.Text = "0"
                     Label2.Text = "0"
                     Label11.Text = "0"
@@ -403,19 +403,19 @@ Partial Public Class Form1
             ' a minute below zero takes an hour, and when the minutes are already zero the third
             ' check takes an hour straight into 59:59. Example: 1:00:00 becomes 0:59:59 through
             ' the third check, and 0:01:00 becomes 0:00:59 through the first.
-            time = time - 1
-            If time < 0 And min > 0 Then
+            sec = sec - 1
+            If sec < 0 And min > 0 Then
                 min = min - 1
-                time = 59
+                sec = 59
             End If
             If min < 0 And hour > 0 Then
                 hour = hour - 1
                 min = 59
             End If
-            If time < 0 And min = 0 And hour > 0 Then
+            If sec < 0 And min = 0 And hour > 0 Then
                 hour = hour - 1
                 min = 59
-                time = 59
+                sec = 59
             End If
         End If
         If RadioButton3.Checked Then
@@ -564,7 +564,7 @@ Partial Public Class Form1
                     min = 0
                     running = False
                     hour = 0
-                    time = 0
+                    sec = 0
                     Label19.Text = ""
                     ComboBox1.Enabled = True
                     ProgressBar1.Value = 0
@@ -618,7 +618,7 @@ Partial Public Class Form1
                         min = 0
                         running = False
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label19.Text = ""
                         ComboBox1.Enabled = True
                         ProgressBar1.Value = 0
@@ -665,7 +665,7 @@ Partial Public Class Form1
                         min = 0
                         running = False
                         hour = 0
-                        time = 0
+                        sec = 0
                         Label19.Text = ""
                         ProgressBar1.Value = 0
                         Label20.Text = "Not Running"
@@ -845,7 +845,7 @@ Partial Public Class Form1
                 min = 0
                 running = False
                 hour = 0
-                time = 0
+                sec = 0
                 Label19.Text = ""
                 ComboBox1.Enabled = True
                 ProgressBar1.Value = 0
@@ -898,7 +898,7 @@ Partial Public Class Form1
                     min = 0
                     running = False
                     hour = 0
-                    time = 0
+                    sec = 0
                     Label19.Text = ""
                     ComboBox1.Enabled = True
                     ProgressBar1.Value = 0
@@ -944,7 +944,7 @@ Partial Public Class Form1
                     min = 0
                     running = False
                     hour = 0
-                    time = 0
+                    sec = 0
                     Label19.Text = ""
                     ProgressBar1.Value = 0
                     Label20.Text = "Not Running"

@@ -59,7 +59,7 @@ Partial Public Class Form1
                 End If
                 'makes sure result is under 100% and above 0%
 
-                If time = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
+                If sec = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
                     If message = True Then
                         ' Both timers stop before any dialog opens, because WinForms timers still
                         ' tick while a modal dialog runs.
@@ -112,7 +112,7 @@ Partial Public Class Form1
                         Label18.Hide()
                         min = 0
                         hour = 0
-                        time = 0
+                        sec = 0
                         ' The labels go back to "0" so the next run can still read them as
                         ' numbers.
                         Label1.Text = "0"
@@ -164,7 +164,7 @@ Partial Public Class Form1
                         min = 0
                         hour = 0
                         running = False
-                        time = 0
+                        sec = 0
                         Label1.Text = "0"
                         Label2.Text = "0"
                         Label11.Text = "0"

@@ -4,7 +4,7 @@ Partial Public Class Form1
     Private components As System.ComponentModel.IContainer
 
     ' Variables used By the Timer
-    Public time As Decimal
+    Public sec As Decimal
     Public min As Decimal
     Public message As Boolean
     Public temp1 As Decimal
@@ -86,10 +86,10 @@ Partial Public Class Form1
                 ' The time counted so far is the end time less the time left, to the nearest
                 ' second, so the end comes on the last tick before sendtime.
                 Dim elapsed As TimeSpan = TimeSpan.FromSeconds((NumericUpDown3.Value * 3600) + (NumericUpDown1.Value * 60) + NumericUpDown2.Value - Math.Round(stimeleft.TotalSeconds))
-                time = elapsed.Seconds
+                sec = elapsed.Seconds
                 min = elapsed.Minutes
                 hour = Math.Floor(elapsed.TotalHours)
-                Label2.Text = time
+                Label2.Text = sec
                 Label1.Text = min
                 Label11.Text = hour
 
@@ -157,9 +157,9 @@ Partial Public Class Form1
                             ProgressBar1.Value = temp3
                         End If
 
-                        ' The run ends when the time, min and hour fields equal the three end-time
+                        ' The run ends when the sec, min and hour fields equal the three end-time
                         ' inputs.
-                        If time = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
+                        If sec = NumericUpDown2.Value And min = NumericUpDown1.Value And hour = NumericUpDown3.Value Then
 
                             ' When message is True, the user's own text is shown at the end.
                             ' Otherwise a fixed text is shown.
@@ -222,7 +222,7 @@ Partial Public Class Form1
                                 Label18.Hide()
                                 min = 0
                                 hour = 0
-                                time = 0
+                                sec = 0
                                 Label1.Text = "0"
                                 Label2.Text = "0"
                                 Label11.Text = "0"
@@ -273,7 +273,7 @@ Partial Public Class Form1
                                 min = 0
                                 hour = 0
                                 running = False
-                                time = 0
+                                sec = 0
                                 Label1.Text = "0"
                                 Label2.Text = "0"
                                 Label11.Text = "0"

@@ -108,13 +108,13 @@ Module Module1
                 Form1.Label21.Show()
                 Form1.Button12.Enabled = False
 
-                ' Count down copies the three fields into min, time and hour. It also shows them
+                ' Count down copies the three fields into min, sec and hour. It also shows them
                 ' on Label1, Label2 and Label11 as the starting values.
                 Form1.min = Form1.NumericUpDown1.Value
-                Form1.time = Form1.NumericUpDown2.Value
+                Form1.sec = Form1.NumericUpDown2.Value
                 Form1.hour = Form1.NumericUpDown3.Value
                 Form1.Label1.Text = Form1.min
-                Form1.Label2.Text = Form1.time
+                Form1.Label2.Text = Form1.sec
                 Form1.Label11.Text = Form1.hour
                 Form1.Label22.Hide()
 
@@ -333,7 +333,7 @@ Module Module1
         Form2.Label2.Text = "0"
         Form2.Label11.Text = "0"
         'readys the values that will be added to the timer (zeros them)
-        Form1.time = Nothing
+        Form1.sec = Nothing
         Form1.hour = Nothing
         Form1.min = Nothing
         Form1.ProgressBar1.Value = 0
@@ -459,7 +459,7 @@ Module Module1
             Form1.Label11.Text = 0 'this releases the label.text variables
             Form1.ProgressBar1.Value = 0
             Form1.min = Nothing
-            Form1.time = Nothing
+            Form1.sec = Nothing
             Form1.hour = Nothing
             Form1.running = False
             Form1.paused = False
@@ -538,7 +538,7 @@ Module Module1
             Form1.Label11.Text = 0 'this releases the label.text variables
             Form1.ProgressBar1.Value = 0
             Form1.min = Nothing
-            Form1.time = Nothing
+            Form1.sec = Nothing
             Form1.hour = Nothing
             Form1.running = False
             Form1.paused = False

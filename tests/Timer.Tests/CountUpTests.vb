@@ -24,13 +24,13 @@ Public Class CountUpTests
         Ui.Run(Sub()
                    startbutton()
                    Main.Timer1.Enabled = False
-                   Main.time = 59
+                   Main.sec = 59
                End Sub)
         KernelSteps(1)
         Assert.Equal("0:1:0", Ui.Run(Function() Main.Label11.Text & ":" & Main.Label1.Text & ":" & Main.Label2.Text))
         Ui.Run(Sub()
                    Main.min = 59
-                   Main.time = 59
+                   Main.sec = 59
                    Main.softwareengine()
                End Sub)
         Assert.Equal("1:0:0", Ui.Run(Function() Main.Label11.Text & ":" & Main.Label1.Text & ":" & Main.Label2.Text))

@@ -43,7 +43,7 @@ Public Class EndTimeTests
                    Main.NumericUpDown2.Value = 30
                    startbutton()
                    Main.Timer1.Enabled = False
-                   Main.time = 20
+                   Main.sec = 20
                    Main.NumericUpDown2.Value = 10
                    Main.ktemp1 = 0
                End Sub)
