@@ -11,8 +11,8 @@ Partial Public Class Form1
     Public starttick As Integer
     Public endtick As Integer
     Public resulttick As Integer
-    Public ktemp1 As Decimal
-    Public ktemp2 As Decimal
+    Public lastsecond As Decimal
+    Public thissecond As Decimal
     Public firstmessage As Boolean = True
 
     ' Milliseconds since the system started, as Windows' GetTickCount gives them.

@@ -15,11 +15,11 @@ Partial Public Class Form1
         ' GetTickCount is in milliseconds. CLng rounds to the nearest whole number rather than
         ' truncating, so the value steps at the half-second, e.g. 12400 ms gives 12 and 12600 ms
         ' gives 13.
-        ktemp2 = CLng(GetTickCount() / 1000)
+        thissecond = CLng(GetTickCount() / 1000)
 
-        ' ktemp1 holds the second recorded at the end of the previous pass; only a larger value
+        ' lastsecond holds the second recorded at the end of the previous pass; only a larger value
         ' lets the body run.
-        If ktemp2 > ktemp1 Then
+        If thissecond > lastsecond Then
             ' Count-up mode: sec, min and hour are seconds, minutes and hours, each carried at
             ' 60; hours have no upper limit.
             If RadioButton1.Checked = True Then
@@ -1005,7 +1005,7 @@ Partial Public Class Form1
         ' The second is read again after all the work, not reused from the top. A pass that runs
         ' past a second boundary, for example while a modal dialog is open, therefore does not
         ' make the very next call count another second.
-        ktemp1 = CLng(GetTickCount() / 1000)
+        lastsecond = CLng(GetTickCount() / 1000)
 
     End Sub
 

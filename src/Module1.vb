@@ -418,7 +418,7 @@ Module Module1
             Form1.sendtime = Date.Now + Form1.stimeleft
             ' Stores the resume moment in seconds. GetTickCount / 1000 uses floating division, so
             ' 12345678 ms becomes 12345.678.
-            Form1.ktemp1 = (Form1.GetTickCount() / 1000)
+            Form1.lastsecond = (Form1.GetTickCount() / 1000)
         End If
     End Sub
 

@@ -20,7 +20,7 @@ Public Class AlarmTests
         Ui.Post(Sub()
                     startbutton()
                     Main.Timer1.Enabled = False
-                    Main.ktemp1 = 0
+                    Main.lastsecond = 0
                     If Main.running Then Ui.Raise(Main.Timer1, "Tick", EventArgs.Empty)
                 End Sub)
         Dim said As String = Nothing
@@ -136,7 +136,7 @@ Public Class AlarmTests
     Private Sub TickAt(ByVal hour As Integer, ByVal minute As Integer)
         ClockAt(hour, minute)
         Ui.Run(Sub()
-                   Main.ktemp1 = 0
+                   Main.lastsecond = 0
                    Main.Timer1.Enabled = True
                End Sub)
     End Sub
@@ -175,7 +175,7 @@ Public Class AlarmTests
             ShowMain()
             StartAtFive(10, 10, 30, "AM", True)
             Ui.Run(Sub()
-                       Main.ktemp1 = 0
+                       Main.lastsecond = 0
                        Main.kernelengine()
                    End Sub)
             Assert.Equal("25 Minutes Remaining", Text(Function() Main.Label22))

@@ -45,7 +45,7 @@ Public Class EndTimeTests
                    Main.Timer1.Enabled = False
                    Main.sec = 20
                    Main.NumericUpDown2.Value = 10
-                   Main.ktemp1 = 0
+                   Main.lastsecond = 0
                End Sub)
         Ui.Post(Sub() Main.kernelengine())
         Assert.Contains("Error Code 4", Ui.CloseMessage("You most likely changed the end time"))

@@ -7,7 +7,7 @@ Public Class OptionsTests
                           stopbutton()
                           startbutton()
                           Main.Timer1.Enabled = False
-                          Main.ktemp1 = 0
+                          Main.lastsecond = 0
                           For i = 1 To 3
                               Ui.Raise(Main.Timer1, "Tick", EventArgs.Empty)
                           Next

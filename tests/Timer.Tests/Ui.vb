@@ -226,7 +226,7 @@ Public MustInherit Class ProgramTest
     Protected Sub KernelSteps(ByVal count As Integer)
         For i = 1 To count
             Ui.Run(Sub()
-                       Forms.Form1.ktemp1 = 0
+                       Forms.Form1.lastsecond = 0
                        Forms.Form1.kernelengine()
                    End Sub)
         Next
