@@ -6,8 +6,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Keyboard shortcut handler on CheckBox2's KeyUp. It does nothing unless usekeys is True. The
     ''' same key map is wired to CheckBox1, so shortcuts work whichever of these has focus; the
-    ''' radio buttons' KeyUp is handled in Form1.2.vb. A change to the map has to be made in all
-    ''' the handlers.
+    ''' radio buttons' KeyUp is handled in Form1.KeyboardControls.vb. A change to the map has to be
+    ''' made in all the handlers.
     ''' </summary>
     Private Sub kctop_Keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CheckBox2.KeyUp
         If usekeys = True Then
