@@ -419,10 +419,9 @@ Partial Public Class Form1
 
     Private Sub MonthCalendar1_DateSelected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateSelected
         ' SelectionEnd is the last day of the selected range, so a range keeps its end date.
-        ' Converting to the short date string and back drops any time of day, so alarmdate holds
-        ' midnight and compares cleanly with Today. Both steps use the current culture's date
-        ' format.
-        alarmdate = CDate(MonthCalendar1.SelectionEnd.ToShortDateString)
+        ' Its Date drops any time of day, so alarmdate holds midnight and compares cleanly with
+        ' Today.
+        alarmdate = MonthCalendar1.SelectionEnd.Date
         ' The test is strict, so Today itself is accepted. Picking yesterday resets to Today,
         ' while picking Today keeps it.
         If alarmdate < Today Then

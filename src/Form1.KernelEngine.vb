@@ -384,7 +384,7 @@ Partial Public Class Form1
                     My.Settings.redundant = False
                 End If
                 ' End time on the same day; an end on a later date is handled further down.
-                If alarmdate = Today.ToShortDateString Then
+                If alarmdate = Today Then
 
                     ' 12 AM is hour 0: subtracting 720 and adding 12 * 60 cancel out, leaving the
                     ' minutes after midnight.
@@ -734,7 +734,7 @@ Partial Public Class Form1
                         Label22.Text = temp7 & " Minute (with " & Label26.Text & " Day) Remaining"
                     ElseIf temp7 = 1 Then
                         Label22.Text = temp7 & " Minute (with " & Label26.Text & " Days) Remaining"
-                    ElseIf Label26.Text = 1 And Label26.Text = 1 Then
+                    ElseIf Label26.Text = 1 Then
                         Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Day) Remaining"
                     Else
                         Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Days) Remaining"
@@ -771,7 +771,7 @@ Partial Public Class Form1
                         Label22.Text = temp7 & " Minute (with " & Label26.Text & " Day) Remaining"
                     ElseIf temp7 = 1 Then
                         Label22.Text = temp7 & " Minute (with " & Label26.Text & " Days) Remaining"
-                    ElseIf Label26.Text = 1 And Label26.Text = 1 Then
+                    ElseIf Label26.Text = 1 Then
                         Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Day) Remaining"
                     Else
                         Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Days) Remaining"

@@ -430,7 +430,7 @@ Partial Public Class Form1
             End If
             ' This region handles a target on the same day; later dates are handled in the
             ' day-of-week region below.
-            If alarmdate = Today.ToShortDateString Then
+            If alarmdate = Today Then
                 If ComboBox1.Text = "AM" And NumericUpDown3.Value = 12 Then
                     temp1 = NumericUpDown1.Value - 720 + (NumericUpDown3.Value * 60)
                     If first = True Then
@@ -771,7 +771,7 @@ Partial Public Class Form1
                     Label22.Text = temp7 & " Minute (with " & Label26.Text & " Day) Remaining"
                 ElseIf temp7 = 1 Then
                     Label22.Text = temp7 & " Minute (with " & Label26.Text & " Days) Remaining"
-                ElseIf Label26.Text = 1 And Label26.Text = 1 Then
+                ElseIf Label26.Text = 1 Then
                     Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Day) Remaining"
                 Else
                     Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Days) Remaining"
@@ -806,7 +806,7 @@ Partial Public Class Form1
                     Label22.Text = temp7 & " Minute (with " & Label26.Text & " Day) Remaining"
                 ElseIf temp7 = 1 Then
                     Label22.Text = temp7 & " Minute (with " & Label26.Text & " Days) Remaining"
-                ElseIf Label26.Text = 1 And Label26.Text = 1 Then
+                ElseIf Label26.Text = 1 Then
                     Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Day) Remaining"
                 Else
                     Label22.Text = temp7 & " Minutes (with " & Label26.Text & " Days) Remaining"
